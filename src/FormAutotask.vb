@@ -357,7 +357,7 @@ headerskip:
         Dim strStatus As String
 
         ' Used as the sale category, limited to 15 characters.
-        strCustomerSource = Microsoft.VisualBasic.Left(mstrTerritoryName, 15)
+        strCustomerSource = Microsoft.VisualBasic.Left(gstrTerritoryName, 15)
         strAddr1 = gstrAddr1
 
 
@@ -1056,9 +1056,8 @@ headerskip:
             ' Sorted by the selected order text, "Ascending" or "Descending", before posting.
             SortList(asInvoiceList, InvoiceDateOrder.Text)
 
+            If Not objMyob.AddInvoice(asInvoiceList, 0) Then Return True
             For Each inv As intoInvoice In asInvoiceList
-                If Not objMyob.AddInvoice(asInvoiceList, 0) Then Exit For
-
                 Select Case inv.InvoiceType
                     ' Each line writes one report row, then one zero-amount row per extra
                     ' description chunk.
@@ -1103,7 +1102,6 @@ headerskip:
                             Next
                         End If
                 End Select
-                Return True
             Next
         Catch ex As Exception
             Return False

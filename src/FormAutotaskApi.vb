@@ -356,7 +356,7 @@ Public Class FormAutotaskApi
         Dim descList As String() = Nothing
         ' The category is cut to 15 characters. Single quotes here and below are doubled, the
         ' escape for quoted text literals.
-        strCategory = Microsoft.VisualBasic.Left(mstrTerritoryName, 15)
+        strCategory = Microsoft.VisualBasic.Left(gstrTerritoryName, 15)
         strAddr1 = mstrBillingAddr1
         strAddr1 = strAddr1.Replace("'", "''")
         strAddr2 = mstrBillingAddr2
@@ -934,8 +934,9 @@ Public Class FormAutotaskApi
             Try
                 If stopImport Then Return False
                 SortList(asInvoiceList, InvoiceDateOrder.Text)
+                Dim posted As Boolean = objMyob.AddInvoice(asInvoiceList, 0)
                 For Each invoice As intoInvoice In asInvoiceList
-                    If objMyob.AddInvoice(asInvoiceList, 0) Then
+                    If posted Then
                         Select Case invoice.InvoiceType
                             Case InvoiceType.Miscellaneous
                                 GenerateMiscellaneousReport("Autotask", GenerateReportParam(invoice, False))

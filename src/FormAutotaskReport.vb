@@ -5,6 +5,9 @@ Imports System.Text
 
 Public Class FormAutotaskReport
 
+    ''' <summary>The report files read here are named ReportPrefix &amp; layout, e.g. AutotaskItem.xml.</summary>
+    Protected ReportPrefix As String = "Autotask"
+
     Private Sub FormAutotaskReport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The list is loaded first so a current row exists before the details are shown.
         Call btnRefresh_Click(sender, e)
@@ -25,15 +28,15 @@ Public Class FormAutotaskReport
             Case "TIME BILLING"
                 ' Cells(1) is the first bound column, the report name, passed in upper case as the
                 ' lookup key.
-                grdDetails.DataSource = GetTimeBillingDT("Autotask", grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
+                grdDetails.DataSource = GetTimeBillingDT(ReportPrefix, grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
             Case "SERVICE"
-                grdDetails.DataSource = GetServiceDT("Autotask", grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
+                grdDetails.DataSource = GetServiceDT(ReportPrefix, grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
             Case "ITEM"
-                grdDetails.DataSource = GetItemDT("Autotask", grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
+                grdDetails.DataSource = GetItemDT(ReportPrefix, grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
             Case "PROFESSIONAL"
-                grdDetails.DataSource = GetProfessionalDT("Autotask", grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
+                grdDetails.DataSource = GetProfessionalDT(ReportPrefix, grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
             Case "MISCELLANEOUS"
-                grdDetails.DataSource = GetMiscellaneousDT("Autotask", grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
+                grdDetails.DataSource = GetMiscellaneousDT(ReportPrefix, grdReportList.CurrentRow.Cells(1).Value.ToString.ToUpper)
         End Select
         If grdDetails.Rows.Count > 0 Then
             ' Column 0 of the details is hidden, and both exports skip it by starting their column
@@ -47,7 +50,7 @@ Public Class FormAutotaskReport
 
     Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         grdReportList.DataSource = Nothing
-        grdReportList.DataSource = GetReportNames("Autotask")
+        grdReportList.DataSource = GetReportNames(ReportPrefix)
         If grdReportList.Rows.Count > 0 Then
             grdReportList.Rows(0).Selected = True
 
@@ -68,15 +71,15 @@ Public Class FormAutotaskReport
         ' Column 0 is the designer-added Delete button column, so the bound data columns start at
         ' index 1. Header clicks report a RowIndex of -1 and are ignored.
         If e.ColumnIndex <> 0 OrElse e.RowIndex < 0 Then Exit Sub
-        If MsgBox("Are you sure you want to delete the report " & grdReportList.Rows(e.RowIndex).Cells(1).Value.ToString & "?", MsgBoxStyle.YesNo, "Autotask") = MsgBoxResult.Yes Then
-            DeleteAutotaskRptByRName(grdReportList.Rows(e.RowIndex).Cells(1).Value.ToString)
+        If MsgBox("Are you sure you want to delete the report " & grdReportList.Rows(e.RowIndex).Cells(1).Value.ToString & "?", MsgBoxStyle.YesNo, ReportPrefix) = MsgBoxResult.Yes Then
+            DeleteAutotaskRptByRName(grdReportList.Rows(e.RowIndex).Cells(1).Value.ToString, ReportPrefix)
             Call btnRefresh_Click(sender, e)
         End If
     End Sub
 
     Private Sub cmdExportCSV_Click(sender As Object, e As EventArgs) Handles cmdExportCSV.Click
         If grdDetails.Rows.Count <= 0 Or grdReportList.Rows.Count <= 0 Then
-            MsgBox("Cannot export to CSV, there should be a report selected and details to import", vbOKOnly, "Autotask")
+            MsgBox("Cannot export to CSV, there should be a report selected and details to import", vbOKOnly, ReportPrefix)
             Exit Sub
         End If
 
@@ -115,7 +118,7 @@ Public Class FormAutotaskReport
 
     Private Sub cmdExportPDF_Click(sender As Object, e As EventArgs) Handles cmdExportPDF.Click
         If grdDetails.Rows.Count <= 0 Or grdReportList.Rows.Count <= 0 Then
-            MsgBox("Cannot export PDF, there should be a report selected and details to import", vbOKOnly, "Autotask")
+            MsgBox("Cannot export PDF, there should be a report selected and details to import", vbOKOnly, ReportPrefix)
             Exit Sub
         End If
 
@@ -132,9 +135,9 @@ Public Class FormAutotaskReport
 
         ' In iTextSharp styles, 7 is bold, italic and underline combined; 1 is bold and 0 is
         ' normal.
-        Dim lFontTitle As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, 7, BaseColor.BLACK)
-        Dim lFontHead As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, 1, BaseColor.BLACK)
-        Dim lFontData As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.FontFamily.TIMES_ROMAN, 8, 0, BaseColor.BLACK)
+        Dim lFontTitle As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, 7, BaseColor.BLACK)
+        Dim lFontHead As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, 1, BaseColor.BLACK)
+        Dim lFontData As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, 0, BaseColor.BLACK)
 
         Dim P As iTextSharp.text.Phrase = New iTextSharp.text.Phrase
         P = New iTextSharp.text.Phrase(New iTextSharp.text.Chunk("Report Name: " & grdReportList.Rows(grdReportList.CurrentRow.Index).Cells(1).Value.ToString, lFontTitle))

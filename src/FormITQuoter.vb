@@ -953,7 +953,7 @@ Public Class FormITQuoter
                                         .ExpenseAccountCode = dt.Rows(c).Item(objITQouterVersion.glcode_costofsales).ToString,
                                         .IncomeAccountCode = dt.Rows(c).Item(objITQouterVersion.glcode_income).ToString}
                                     Dim addResult As String = objMyob.AddItem(myobItem)
-                                    If Not addResult.ToUpper.Equals("TRUE", StringComparison.OrdinalIgnoreCase) Then
+                                    If Not (addResult.Equals("TRUE", StringComparison.OrdinalIgnoreCase) OrElse addResult.Equals("success", StringComparison.OrdinalIgnoreCase)) Then
                                         globals.WriteLog(String.Format("Unable to create product '{0}' in MYOB", strItemCode))
                                         Continue For
                                     End If

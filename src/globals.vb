@@ -442,12 +442,12 @@ Public Module globals
         End Try
     End Function
 
-    Public Sub DeleteAutotaskRptByRName(ByVal reportName As String)
-        DeleteReportDataTable("AutotaskService", reportName)
-        DeleteReportDataTable("AutotaskTimeBilling", reportName)
-        DeleteReportDataTable("AutotaskProfessional", reportName)
-        DeleteReportDataTable("AutotaskItem", reportName)
-        DeleteReportDataTable("AutotaskMiscellaneous", reportName)
+    Public Sub DeleteAutotaskRptByRName(ByVal reportName As String, Optional ByVal fName As String = "Autotask")
+        DeleteReportDataTable(fName & "Service", reportName)
+        DeleteReportDataTable(fName & "TimeBilling", reportName)
+        DeleteReportDataTable(fName & "Professional", reportName)
+        DeleteReportDataTable(fName & "Item", reportName)
+        DeleteReportDataTable(fName & "Miscellaneous", reportName)
     End Sub
 
     Private Sub DeleteReportDataTable(ByVal fName As String, ByVal reportName As String)

@@ -1,0 +1,20 @@
+#!/usr/bin/env bash
+# Builds the program, its stand-ins and the tests, starts the stand-in servers, and runs the
+# tests under Mono. Run it under a display (xvfb-run -a bash tests/run.sh where there is none).
+set -euo pipefail
+root="$(cd "$(dirname "$0")/.." && pwd)"
+cd "$root"
+dotnet build tests/garroTia.Tests -c Release -nologo -v q
+source stubs/env.sh
+out="$root/tests/garroTia.Tests/bin/Release/net48"
+runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48*/ | head -1)
+set +e
+mono "$runner/xunit.console.exe" "$out/garroTia.Tests.dll" -noshadow -noappdomain -xml "$out/results.xml" "$@"
+rc=$?
+set -e
+python3 - "$out/results.xml" <<'PY' || true
+import sys, xml.etree.ElementTree as ET
+a = ET.parse(sys.argv[1]).getroot().find("assembly")
+print(f"{a.get('passed')} passed, {a.get('failed')} failed, {a.get('skipped')} skipped")
+PY
+exit $rc
