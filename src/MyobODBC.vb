@@ -75,7 +75,7 @@ Public Class MyobOdbc
             dt = GetDataTableByQuery("select distinct comment from Comments")
 
             If Not dt Is Nothing Then
-                comments.AddRange(From row As DataRow In dt.Rows Select row("comment"))
+                comments.AddRange(From row As DataRow In dt.Rows Select CStr(row("comment")))
             End If
         Catch ex As Exception
             WriteLog(ex.ToString)
