@@ -33,9 +33,9 @@ Public Class AutotaskApi
             End If
 
         Catch wex As System.Net.WebException
-            ' A protocol-violation WebException is reported as bad credentials. Other web errors
-            ' return False with no message.
-            If showMsg And wex.Message.Contains("The server committed a protocol violation") Then
+            ' A protocol violation or an HTTP 401 answer is reported as bad credentials. Other web
+            ' errors return False with no message.
+            If showMsg And (wex.Message.Contains("The server committed a protocol violation") OrElse (TypeOf wex.Response Is System.Net.HttpWebResponse AndAlso CType(wex.Response, System.Net.HttpWebResponse).StatusCode = System.Net.HttpStatusCode.Unauthorized)) Then
                 MsgBox("Incorrect user id and/or password")
             End If
             Return False

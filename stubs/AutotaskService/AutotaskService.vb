@@ -166,6 +166,9 @@ Module AutotaskService
     End Function
 
     Function Holds(e As XElement, field As String, op As String, value As String) As Boolean
+        Dim ops = {"equals", "notequal", "greaterthan", "lessthan", "greaterthanorequals", "lessthanorequals"}
+        Dim k = Array.IndexOf(ops, op.ToLowerInvariant())
+        If k < 0 Then Throw New ArgumentException("Operator not offered: " & op)
         Dim type = "long", text As String
         If field.Equals("id", StringComparison.OrdinalIgnoreCase) Then
             text = e.Attribute("id").Value
@@ -182,15 +185,7 @@ Module AutotaskService
             Case "boolean" : c = Boolean.Parse(text).CompareTo(value = "1" OrElse value.Equals("true", StringComparison.OrdinalIgnoreCase))
             Case Else : c = Decimal.Parse(text, NumberStyles.Float, Inv).CompareTo(Decimal.Parse(value, NumberStyles.Float, Inv))
         End Select
-        Select Case op.ToLowerInvariant()
-            Case "equals" : Return c = 0
-            Case "notequal" : Return c <> 0
-            Case "greaterthan" : Return c > 0
-            Case "lessthan" : Return c < 0
-            Case "greaterthanorequals" : Return c >= 0
-            Case "lessthanorequals" : Return c <= 0
-        End Select
-        Throw New ArgumentException("Operator not offered: " & op)
+        Return {c = 0, c <> 0, c > 0, c < 0, c >= 0, c <= 0}(k)
     End Function
 
     ' Query dates come as month/day/year (any one-character separator), optionally with a time;
