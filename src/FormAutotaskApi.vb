@@ -1091,7 +1091,7 @@ Public Class FormAutotaskApi
                 objTrans.Rollback()
                 Return False
             End If
-            strDescription = list(i).descriptionStr
+            strDescription = list(i).successString
             cmd.CommandText = list(i).strInsert
             cmd.ExecuteNonQuery()
 

@@ -308,7 +308,7 @@ Partial Public Class MyobApi
         Dim invoiceService As New InvoiceService(myConfiguration, Nothing, myOAuthKeyService)
 
         Dim invoices As PagedCollection(Of Invoice) = invoiceService.GetRange(_companyfile, invoiceFilter, myCredentials)
-        If invoices Is Nothing Or (invoices.Count Is Nothing) Then
+        If invoices Is Nothing OrElse If(invoices.Count, 0) = 0 Then
             Return False
         End If
 

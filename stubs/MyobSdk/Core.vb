@@ -111,8 +111,3 @@ Namespace MYOB.AccountRight.SDK
     End Class
 End Namespace
 
-Namespace MYOB.AccountRight.SDK.Extensions
-    ''' <summary>Imported by frmNewSupplier.vb; no members are called.</summary>
-    Public Module ServiceExtensions
-    End Module
-End Namespace
