@@ -4,7 +4,7 @@
 set -euo pipefail
 root="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$root"
-dotnet build tests/garroTia.Tests -c Release -nologo -v q
+for p in tests/garroTia.Tests stubs/AutotaskService stubs/ITQuoterServer; do dotnet build "$p" -c Release -nologo -v q; done
 source stubs/env.sh
 out="$root/tests/garroTia.Tests/bin/Release/net48"
 runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48*/ | head -1)
