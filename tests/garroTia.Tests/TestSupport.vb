@@ -66,6 +66,22 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Answers the next open or save file dialog with the given path, as a user typing it.</summary>
+    Public Sub AnswerFileDialog(fileName As String)
+        Dim handler As Func(Of Form, Boolean) = Nothing
+        handler = Function(f As Form) As Boolean
+                      If f.GetType().Name <> "DialogForm" Then Return False
+                      Dim owner = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                      If TypeOf owner IsNot FileDialog Then Return False
+                      FormHandlers.Remove(handler)
+                      Dim t = GetType(FileDialog)
+                      CType(t.GetField("fileNameComboBox", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), ComboBox).Text = fileName
+                      t.GetMethod("OnClickOpenSaveButton", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(owner, {Nothing, EventArgs.Empty})
+                      Return True
+                  End Function
+        FormHandlers.Add(handler)
+    End Sub
+
     ''' <summary>Clicks a control of a form as the user would, through its Click event.</summary>
     Public Sub Click(form As Object, controlName As String)
         Dim ctrl = Field(form, controlName)
@@ -82,6 +98,51 @@ Public Module Ui
         End While
         Return CallByName(form, name, CallType.Get)
     End Function
+
+    ''' <summary>The project's root folder (holding src/, stubs/ and tests/).</summary>
+    Public Function RepoRoot() As String
+        Dim dir = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(dir, "stubs"))
+            dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar))
+        End While
+        Return dir
+    End Function
+
+    ''' <summary>
+    ''' MYOB through the ODBC stand-in, as Configuration > MYOB would set it: a new sample company
+    ''' file made by stubs/odbc/make_company_file.sh. Returns the file's path.
+    ''' </summary>
+    Public Function UseOdbcMyob() As String
+        Dim file = Path.Combine(strAppDir, "sample.myo")
+        Dim script = Path.Combine(RepoRoot(), "stubs", "odbc", "make_company_file.sh")
+        Dim p = Process.Start(New ProcessStartInfo("sh", String.Format("""{0}"" ""{1}""", script, file)) With {.UseShellExecute = False})
+        p.WaitForExit()
+        Assert.Equal(0, p.ExitCode)
+        gMyobType = MyobType.MyobOdbc
+        gstrDatabase = file
+        gstrExe = "/opt/myob/myob.exe"
+        gstrUser = "Administrator"
+        gstrPassword = ""
+        gstrVersionDB = "MYOAU2011"
+        gstrCountry = "Australia"
+        gstrCountryDB = "AUS"
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' MYOB through the AccountRight API stand-in (local API), with its store seeded anew; the
+    ''' Australian sample company file.
+    ''' </summary>
+    Public Sub UseApiMyob()
+        Global.MYOB.AccountRight.SDK.LocalStore.Reset()
+        gMyobType = MyobType.MyobApiLocal
+        gstrMyobApiUrl = "http://localhost:8080/accountright"
+        gstrMyobApiCompanyId = "9463b3d4-2815-5d14-9f2d-2a752a5c3cd1"
+        gstrMyobFileUserId = "Administrator"
+        gstrMyobFilePassword = ""
+        gstrCountry = "Australia"
+        gstrCountryDB = "AUS"
+    End Sub
 
     ''' <summary>Points the program's configuration files at a new empty folder.</summary>
     Public Function UseTempConfigFolder() As String
