@@ -101,7 +101,7 @@ Public Module Ui
 
     ''' <summary>The project's root folder (holding src/, stubs/ and tests/).</summary>
     Public Function RepoRoot() As String
-        Dim dir = AppDomain.CurrentDomain.BaseDirectory
+        Dim dir = Path.GetDirectoryName(GetType(Ui).Assembly.Location)
         While Not Directory.Exists(Path.Combine(dir, "stubs"))
             dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar))
         End While
