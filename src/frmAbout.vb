@@ -4,10 +4,13 @@
 Public Class frmAbout
 
     Private Sub frmAbout_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Text = "About " & My.Application.Info.Title
-        lblProductName.Text = My.Application.Info.ProductName
-        lblVersion.Text = "Version " & My.Application.Info.Version.ToString
-        lblCopyright.Text = My.Application.Info.Copyright
+        ' This assembly's own information, whichever program hosts it (My.Application.Info reads
+        ' the entry assembly's).
+        Dim info As New ApplicationServices.AssemblyInfo(GetType(frmAbout).Assembly)
+        Text = "About " & info.Title
+        lblProductName.Text = info.ProductName
+        lblVersion.Text = "Version " & info.Version.ToString
+        lblCopyright.Text = info.Copyright
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click

@@ -188,6 +188,8 @@ Public Module globals
         ITAllocationFileName = Path.Combine(strAppDir, "ITAllocation.xml")
         ITAllocationPurchaseFileName = Path.Combine(strAppDir, "ITAllocationPurchase.xml")
         CustomerMappingList = Path.Combine(strAppDir, "Customer.xml")
+        SupplierMappingList = Path.Combine(strAppDir, "Supplier.xml")
+        MyobSettingsFileName = Path.Combine(strAppDir, "MyobSettings.xml")
         Custom = Path.Combine(strAppDir, "Custom.xml")
 
         w.Close()
@@ -297,6 +299,12 @@ Public Module globals
 
         If File.Exists(Path.Combine(sName, "Customer.xml")) Then
             File.Copy(Path.Combine(sName, "Customer.xml"), Path.Combine(dName, "Customer.xml"), True)
+        End If
+        If File.Exists(Path.Combine(sName, "Supplier.xml")) Then
+            File.Copy(Path.Combine(sName, "Supplier.xml"), Path.Combine(dName, "Supplier.xml"), True)
+        End If
+        If File.Exists(Path.Combine(sName, "MyobSettings.xml")) Then
+            File.Copy(Path.Combine(sName, "MyobSettings.xml"), Path.Combine(dName, "MyobSettings.xml"), True)
         End If
 
         If File.Exists(Path.Combine(sName, "AutotaskService.xml")) Then
