@@ -93,9 +93,8 @@ Public Class frmNewSupplier
             blnIndividual = False
             address5 = ""
 
-            ' Outside ODBC mode apostrophes are doubled for the lookup only, e.g. "O'Neil" becomes
-            ' "O''NEIL" after UCase and Trim; AddSupplier still gets the unescaped name.
-            strCName = IIf(gMyobType = MyobType.MyobOdbc, strCustomer, strCustomer.Replace("'", "''")).ToString
+            ' GetSupplier doubles apostrophes for its filter itself, so the name is passed as is.
+            strCName = strCustomer
 
             blnCustomerExist = _objMyob.IsExistingSupplier(UCase(strCName).Trim)
 

@@ -993,7 +993,7 @@ Public Module globals
     Public Function RequiredFormatString(ByVal str As String) As String
 
         If globals.gMyobType = MyobType.MyobOdbc Then
-            Return str.Replace("'", "''")
+            Return str ' MyobOdbc escapes the quotes of what it writes
         Else
             Return str.Replace("''", "'")
         End If
