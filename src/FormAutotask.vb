@@ -1056,7 +1056,8 @@ headerskip:
             ' Sorted by the selected order text, "Ascending" or "Descending", before posting.
             SortList(asInvoiceList, InvoiceDateOrder.Text)
 
-            If Not objMyob.AddInvoice(asInvoiceList, 0) Then Return True
+            ' An empty queue (a new account or the batch end before any line) posts nothing.
+            If asInvoiceList.Count = 0 OrElse Not objMyob.AddInvoice(asInvoiceList, 0) Then Return True
             For Each inv As intoInvoice In asInvoiceList
                 Select Case inv.InvoiceType
                     ' Each line writes one report row, then one zero-amount row per extra
@@ -1164,10 +1165,11 @@ headerskip:
             Case InvoiceType.TimeBilling
 
                 If subType = False Then
-                    reportParams = {reportName, invoice.AccountNumber, invoice.strLayoutType, invoice.CoLastName, invoice.SaleDate.ToShortDateString(), invoice.Description _
-                                   , invoice.CustomersNumber, "P", invoice.HoursUnits.ToString, invoice.Rate, invoice.ActivityID, invoice.ExTaxTotal.ToString() _
-                                   , invoice.IncTaxTotal.ToString, invoice.Comment, invoice.Memo, invoice.FreightTaxCode, invoice.SalespersonLastName, invoice.SalespersonFirstName _
-                                   , invoice.GSTAmount.ToString, "I", invoice.ShippingDate.ToShortDateString(), invoice.InvoiceNumber, invoice.Category}
+                    ' Time billing lines carry Note, ExTaxAmount, IncTaxAmount and DetailDate.
+                    reportParams = {reportName, invoice.AccountNumber, invoice.strLayoutType, invoice.CoLastName, invoice.SaleDate.ToShortDateString(), invoice.Note _
+                                   , invoice.CustomersNumber, "P", invoice.HoursUnits.ToString, invoice.Rate, invoice.ActivityID, invoice.ExTaxAmount.ToString() _
+                                   , invoice.IncTaxAmount.ToString, invoice.Comment, invoice.Memo, invoice.FreightTaxCode, invoice.SalespersonLastName, invoice.SalespersonFirstName _
+                                   , invoice.GSTAmount.ToString, "I", invoice.DetailDate.ToShortDateString(), invoice.InvoiceNumber, invoice.Category}
                 Else
                     reportParams = {reportName, invoice.AccountNumber, invoice.strLayoutType, invoice.CoLastName, invoice.SaleDate.ToShortDateString(), invoice.mstrSummaryNotesExt(i) _
                                    , invoice.CustomersNumber, "P", "0", "0", invoice.ActivityID, "0", "0", invoice.Comment, invoice.Memo, invoice.FreightTaxCode, invoice.SalespersonLastName, invoice.SalespersonFirstName _
@@ -1179,7 +1181,7 @@ headerskip:
                 If subType = False Then
                     reportParams = {reportName, invoice.AccountNumber, invoice.strLayoutType, invoice.CoLastName, invoice.AddressLine1, invoice.AddressLine2 _
                                    , invoice.AddressLine3, invoice.AddressLine4, invoice.SaleDate.ToShortDateString(), invoice.CustomersNumber _
-                                   , invoice.AccountNumber, "P", invoice.Description, invoice.exTaxPrice.ToString, invoice.IncTaxPrice.ToString, invoice.Comment _
+                                   , invoice.AccountNumber, "P", invoice.Description, invoice.ExTaxAmount.ToString, invoice.IncTaxAmount.ToString, invoice.Comment _
                                    , invoice.Memo, invoice.SalespersonLastName, invoice.SalespersonFirstName, invoice.FreightTaxCode, "0", invoice.GSTAmount.ToString _
                                    , "0", "0", "0", invoice.FreightTaxCode, "0", "0", "0", "I", invoice.ShippingDate.ToShortDateString(), invoice.InvoiceNumber, invoice.Category}
                 Else
@@ -1435,10 +1437,11 @@ headerskip:
                     gblnImport = True
                 Else
                     frmNew = New frmNewCustomers(objMyob, False)
-                    mstrCustName = gstrCustomer
                 End If
 
                 frmNew.ShowDialog()
+                ' Mapping leaves the chosen MYOB card in gstrCustomer once the dialog closes.
+                If intAnswer = MsgBoxResult.No Then mstrCustName = gstrCustomer
 
             End If
         Else 'customer is valid
