@@ -340,7 +340,7 @@ Public Class FormConfigITQuoter
 
             End If
 
-            GetITGlCodes(TransactionType.Sales, DirectCast(dgITAllocationPurchase.Columns(0), DataGridViewComboBoxColumn))
+            GetITGlCodes(TransactionType.Purchase, DirectCast(dgITAllocationPurchase.Columns(0), DataGridViewComboBoxColumn))
 
             If System.IO.File.Exists(ITAllocationPurchaseFileName) Then
                 CheckAndEncryptFile(ITAllocationPurchaseFileName)

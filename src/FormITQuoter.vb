@@ -80,6 +80,10 @@ Public Class FormITQuoter
                 End If
                 ' update order in IT Quoter table
                 globals.UpdateITQuoterSQLServer(obj.ItQouterUpdateQuery)
+                ' one report row per posted line, as FormAutotask's commitData writes them
+                For Each inv As intoInvoice In asInvoiceList
+                    WriteReportRow(inv, importType)
+                Next
                 Exit For
             Next
         Catch exp As Global.System.Data.Odbc.OdbcException
@@ -138,6 +142,33 @@ Public Class FormITQuoter
         End Try
         Return True
     End Function
+
+    ''' <summary>
+    ''' Writes a posted line to the ITQuoter report file of its layout; a purchase fills the sale
+    ''' columns with its purchase date, number and status.
+    ''' </summary>
+    Private Sub WriteReportRow(ByVal inv As intoInvoice, ByVal importType As Integer)
+        Dim docDate As String = IIf(importType = 0, inv.SaleDate, inv.PurchaseDate).ToShortDateString()
+        Dim docNumber As String = IIf(importType = 0, inv.CustomersNumber, inv.PurchaseNumber)
+        Dim status As String = IIf(importType = 0, inv.SaleStatus, inv.PurchaseStatus)
+        Select Case inv.InvoiceType
+            Case InvoiceType.Miscellaneous
+                reportParams = GetMiscellaneousParams(reportName, inv.AccountNumber, inv.strLayoutType, inv.CoLastName, docDate, docNumber, inv.Description, inv.AccountNumber, inv.ExTaxAmount, inv.IncTaxAmount, inv.Memo, inv.TaxCode, inv.SalespersonLastName, inv.SalespersonFirstName, inv.GSTAmount, status, inv.InvoiceNumber)
+                GenerateMiscellaneousReport("ITQuoter", reportParams.Concat({inv.Category}).ToArray())
+            Case InvoiceType.Item
+                reportParams = GetItemParams(reportName, inv.ItemNumber, inv.strLayoutType, inv.CoLastName, inv.AddressLine1, inv.AddressLine2, inv.AddressLine3, inv.AddressLine4, inv.InvoiceNumber, docDate, docNumber, inv.ItemNumber, inv.DeliveryStatus, inv.Quantity, inv.Description, inv.exTaxPrice, inv.exTaxPrice, inv.IncTaxPrice, inv.Discount, inv.ExTaxTotal, inv.IncTaxTotal, inv.Comment, inv.Memo, inv.SalespersonLastName, inv.SalespersonFirstName, inv.TaxCode, "0", inv.GSTAmount, "0", inv.FreightExTaxAmount, inv.FreightIncTaxAmount, inv.FreightTaxCode, "0", inv.FreightGSTAmount, "0", status, inv.ShippingDate.ToShortDateString())
+                GenerateItemReport("ITQuoter", reportParams)
+            Case InvoiceType.Professional
+                reportParams = GetProfessionalParams(reportName, inv.AccountNumber, inv.strLayoutType, inv.CoLastName, docDate, docNumber, inv.DeliveryStatus, inv.Description, inv.AccountNumber, inv.ExTaxAmount, inv.IncTaxAmount, inv.Comment, inv.Memo, inv.TaxCode, inv.SalespersonLastName, inv.SalespersonFirstName, inv.GSTAmount, status, inv.DetailDate.ToShortDateString(), inv.InvoiceNumber)
+                GenerateProfessionalReport("ITQuoter", reportParams)
+            Case InvoiceType.TimeBilling
+                reportParams = GetTimeBillingParams(reportName, inv.ActivityID, inv.strLayoutType, inv.CoLastName, docDate, inv.Note, docNumber, inv.DeliveryStatus, inv.HoursUnits, inv.Rate, inv.ActivityID, inv.ExTaxAmount, inv.IncTaxAmount, inv.Comment, inv.Memo, inv.TaxCode, inv.SalespersonLastName, inv.SalespersonFirstName, inv.GSTAmount, status, inv.DetailDate.ToShortDateString(), inv.InvoiceNumber)
+                GenerateTimeBillingReport("ITQuoter", reportParams.Concat({inv.Category}).ToArray())
+            Case InvoiceType.Service
+                reportParams = GetServiceParams(reportName, inv.AccountNumber, inv.strLayoutType, inv.CoLastName, inv.AddressLine1, inv.AddressLine2, inv.AddressLine3, inv.AddressLine4, docDate, docNumber, inv.AccountNumber, inv.DeliveryStatus, inv.Description, inv.ExTaxAmount, inv.IncTaxAmount, inv.Comment, inv.Memo, inv.SalespersonLastName, inv.SalespersonFirstName, inv.TaxCode, "0", inv.GSTAmount, "0", inv.FreightExTaxAmount, inv.FreightIncTaxAmount, inv.FreightTaxCode, "0", inv.FreightGSTAmount, "0", status, inv.ShippingDate.ToShortDateString(), inv.InvoiceNumber)
+                GenerateServiceReport("ITQuoter", reportParams.Concat({inv.Category}).ToArray())
+        End Select
+    End Sub
 
     Public Class InvoiceItemData
         Public strInsert As String
@@ -569,6 +600,7 @@ Public Class FormITQuoter
     End Sub
 
     Public Sub BtnImportClickEvent(Optional ByVal strImportType As String = "Sales")
+        reportName = "ITQuoter " & strImportType & " - " & Now.ToShortDateString & " - " & Now.ToLongTimeString
         ImportITQuoter(IIf(strImportType.ToUpper = "SALES", 0, 1))
         BtnRefreshClickEvent()
         globals.CloseMyobConnection()
