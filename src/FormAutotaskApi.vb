@@ -57,13 +57,14 @@ Public Class FormAutotaskApi
 #End Region
 
     ''' <summary>
-    ''' Selecting Today last fires its handler, which sets both dates to today.
+    ''' Today is selected first, then the saved import duration, if any, replaces it.
     ''' </summary>
     Private Sub FormAutotaskApi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         InvoiceDateOrder.Text = "Ascending"
         LoadMyobSettings()
         LoadConfiguration()
         rbToday.Checked = True
+        SetImportDuration(gstrAutoTaskApiImportDuration)
     End Sub
 
     ''' <summary>
@@ -290,7 +291,6 @@ Public Class FormAutotaskApi
                 WriteLog("Found " & lineItems.Count & " lines items for invoice id: " & inv.id)
                 For Each item As BillingItem In lineItems
                     WriteLog(New String("*"c, 100))
-                    mstrInvoiceNumber = ""
                     If InvoiceItem(item, client) Then
                         Importit()
                     End If
@@ -357,13 +357,13 @@ Public Class FormAutotaskApi
         ' The category is cut to 15 characters. Single quotes here and below are doubled, the
         ' escape for quoted text literals.
         strCategory = Microsoft.VisualBasic.Left(gstrTerritoryName, 15)
-        strAddr1 = mstrBillingAddr1
+        strAddr1 = gstrAddr1
         strAddr1 = strAddr1.Replace("'", "''")
-        strAddr2 = mstrBillingAddr2
+        strAddr2 = gstrAddr2
         strAddr2 = strAddr2.Replace("'", "''")
-        strAddr3 = mstrBillingCity & " " & mstrBillingRegion
+        strAddr3 = gstrCity & " " & gstrState
         strAddr3 = strAddr3.Replace("'", "''")
-        strAddr4 = mstrBillingCountry & " " & mstrBillingPostalCode
+        strAddr4 = gstrCountry & " " & gstrPostCode
         strAddr4 = strAddr4.Replace("'", "''")
         strCoLastName = mstrCustName
         If LogConfiguration Then
@@ -1307,8 +1307,7 @@ Public Class FormAutotaskApi
                     WriteLog("Getting Resource from API")
                     Dim resource As Resource = client.GetItemById(Of Resource)(ticket.AssignedResourceID, True)
                     If resource IsNot Nothing Then
-                        mstrResourceName = resource.FirstName & " " & resource.LastName
-                        mstrContact = resource.OfficePhone
+                        mstrResourceName = resource.LastName & ", " & resource.FirstName
                     End If
                 End If
             End If
