@@ -934,7 +934,7 @@ Public Class FormAutotaskApi
             Try
                 If stopImport Then Return False
                 SortList(asInvoiceList, InvoiceDateOrder.Text)
-                Dim posted As Boolean = objMyob.AddInvoice(asInvoiceList, 0)
+                Dim posted As Boolean = asInvoiceList.Count > 0 AndAlso objMyob.AddInvoice(asInvoiceList, 0)
                 For Each invoice As intoInvoice In asInvoiceList
                     If posted Then
                         Select Case invoice.InvoiceType
@@ -1041,8 +1041,8 @@ Public Class FormAutotaskApi
             Case InvoiceType.TimeBilling
                 If (Not subType) Then
                     reportParams = {reportName, invoice.AccountNumber, invoice.strLayoutType, invoice.CoLastName, _
-                                    invoice.SaleDate.ToShortDateString, invoice.Description, invoice.CustomersNumber, "P", invoice.HoursUnits.ToString, invoice.Rate, invoice.ActivityID, invoice.ExTaxTotal.ToString, invoice.IncTaxTotal.ToString, _
-                                    invoice.Comment, invoice.Memo, invoice.FreightTaxCode, invoice.SalespersonLastName, invoice.SalespersonFirstName, invoice.GSTAmount.ToString, "I", invoice.ShippingDate.ToShortDateString, invoice.InvoiceNumber, invoice.Category}
+                                    invoice.SaleDate.ToShortDateString, invoice.Note, invoice.CustomersNumber, "P", invoice.HoursUnits.ToString, invoice.Rate, invoice.ActivityID, invoice.ExTaxAmount.ToString, invoice.IncTaxAmount.ToString, _
+                                    invoice.Comment, invoice.Memo, invoice.FreightTaxCode, invoice.SalespersonLastName, invoice.SalespersonFirstName, invoice.GSTAmount.ToString, "I", invoice.DetailDate.ToShortDateString, invoice.InvoiceNumber, invoice.Category}
                 Else
                     reportParams = {reportName, invoice.AccountNumber, invoice.strLayoutType, invoice.CoLastName, _
                                   invoice.SaleDate.ToShortDateString, invoice.mstrSummaryNotesExt(i), invoice.CustomersNumber, "P", "0", "0", invoice.ActivityID, "0", "0", _
@@ -1056,7 +1056,7 @@ Public Class FormAutotaskApi
         invoice.AddressLine2, _
         invoice.AddressLine3, _
         invoice.AddressLine4, _
-        invoice.SaleDate.ToShortDateString, invoice.CustomersNumber, invoice.AccountNumber, "P", invoice.Description, invoice.exTaxPrice.ToString, invoice.IncTaxPrice.ToString, _
+        invoice.SaleDate.ToShortDateString, invoice.CustomersNumber, invoice.AccountNumber, "P", invoice.Description, invoice.ExTaxAmount.ToString, invoice.IncTaxAmount.ToString, _
         invoice.Comment, invoice.Memo, invoice.SalespersonLastName, invoice.SalespersonFirstName, _
         invoice.FreightTaxCode, "0", invoice.GSTAmount.ToString, "0", "0", "0", _
         invoice.FreightTaxCode, "0", "0", "0", "I", invoice.ShippingDate.ToShortDateString, invoice.InvoiceNumber, invoice.Category}
