@@ -55,29 +55,6 @@ Public Class MyobApiTests
     End Sub
 
     <Fact>
-    Public Sub CustomerAddedThroughNewCustomerFormIsFoundByGetCustomer()
-        Ui.Run(Sub()
-                   UseTempConfigFolder()
-                   UseApiMyob()
-                   gstrCustomer = "Harbour Lights Cafe"
-                   gstrAddr1 = "3 Pier Street"
-                   gstrCity = "Fremantle"
-                   gstrState = "WA"
-                   gstrPostCode = "6160"
-                   gstrGSTcode = "GST"
-                   custValid = False
-                   Dim myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
-                   Dim form As New frmNewCustomers(myob, True)
-                   form.Show()
-                   Click(form, "cmdSave")
-                   Assert.True(custValid)
-                   Dim found = myob.GetCustomer("harbour lights cafe")
-                   Assert.NotNull(found)
-                   Assert.Equal("Fremantle", found.City)
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub SupplierWithAnApostropheIsFoundAndNotAddedTwice()
         Ui.Run(Sub()
                    UseTempConfigFolder()

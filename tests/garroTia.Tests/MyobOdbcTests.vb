@@ -38,11 +38,15 @@ Public Class MyobOdbcTests
                End Sub)
     End Sub
 
-    <Fact>
-    Public Sub CardAddedThroughNewCustomerFormIsFoundByGetCustomer()
+    ''' <summary>Through either MYOB stand-in (issues 3 and 4).</summary>
+    <Theory>
+    <InlineData(MyobType.MyobOdbc)>
+    <InlineData(MyobType.MyobApiLocal)>
+    Public Sub CardAddedThroughNewCustomerFormIsFoundByGetCustomer(type As MyobType)
         Ui.Run(Sub()
                    UseTempConfigFolder()
-                   UseOdbcMyob()
+                   If type = MyobType.MyobOdbc Then UseOdbcMyob() Else UseApiMyob()
+                   gstrGSTcode = "GST"
                    gstrCustomer = "Harbour Lights Cafe"
                    gstrAddr1 = "3 Pier Street"
                    gstrCity = "Fremantle"
