@@ -1205,9 +1205,10 @@ Public Class FormAutotaskApi
                 gblnImport = True
             Else
                 frn = New frmNewCustomers(objMyob, False)
-                mstrCustName = gstrCustomer
             End If
             frn.ShowDialog()
+            ' Mapping leaves the chosen MYOB card in gstrCustomer once the dialog closes.
+            If intMsgRes = MsgBoxResult.No Then mstrCustName = gstrCustomer
         Else
             custValid = True
         End If

@@ -30,12 +30,12 @@ Public Class AutotaskServiceFixture
         Dim acct = Function(id%, name$) <Account id=<%= id %>><AccountName><%= name %></AccountName><Address1>1 Test St</Address1><Address2>Level 3</Address2>
                                                <City>Sydney</City><State>NSW</State><PostalCode>2000</PostalCode><Country>Australia</Country><Phone>02 9555 0100</Phone><WebAddress>x.example</WebAddress></Account>
         Dim person = Function(kind$, id%, first$, last$) New XElement(kind, New XAttribute("id", id), New XElement("FirstName", first), New XElement("LastName", last))
-        Dim doc = <AutotaskData><%= acct(1, "Acme Pty Ltd") %><%= acct(2, "Blue Sky Consulting") %><AllocationCode id="10"><Name>Remote Support</Name></AllocationCode>
+        Dim doc = <AutotaskData><%= acct(1, "Acme Pty Ltd") %><%= acct(2, "Blue Sky Consulting") %><%= acct(3, "Harbour Cafe") %><AllocationCode id="10"><Name>Remote Support</Name></AllocationCode>
                       <%= person("Contact", 40, "Mia", "Roberts") %><%= person("Contact", 41, "Tom", "Baker") %>
                       <%= person("Resource", 30, "Sam", "Nguyen") %><%= person("Resource", 31, "Priya", "Patel") %>
-                      <%= ticket(60, 1, 40, 30) %><%= ticket(61, 2, 41, 31) %>
-                      <%= invoice(1001, 1, "today-1") %><%= invoice(1002, 2, "today-1") %><%= invoice(1003, 1, "today") %><%= invoice(1004, 1, "today-2") %>
-                      <%= line(1, 1001, 60, 100) %><%= line(2, 1001, 60, 50) %><%= line(3, 1002, 61, 80) %><%= line(4, 1003, 60, 70) %><%= line(5, 1004, 60, 60) %>
+                      <%= ticket(60, 1, 40, 30) %><%= ticket(61, 2, 41, 31) %><%= ticket(62, 3, 41, 31) %>
+                      <%= invoice(1001, 1, "today-1") %><%= invoice(1002, 2, "today-1") %><%= invoice(1003, 1, "today") %><%= invoice(1004, 1, "today-2") %><%= invoice(1005, 3, "today-40") %>
+                      <%= line(1, 1001, 60, 100) %><%= line(2, 1001, 60, 50) %><%= line(3, 1002, 61, 80) %><%= line(4, 1003, 60, 70) %><%= line(5, 1004, 60, 60) %><%= line(6, 1005, 62, 90) %>
                   </AutotaskData>
         doc.Save(data)
         Dim exe = Path.Combine(RepoRoot(), "stubs", "AutotaskService", "bin", "Release", "net48", "AutotaskService.exe")
@@ -113,6 +113,34 @@ Public Class AutotaskApiTests
                    Dim report As New DataSet()
                    report.ReadXml(Path.Combine(strAppDir, "AutotaskService.xml"))
                    Assert.Equal({"7001", "7001", "7002"}, report.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("InvoiceNumber"))).OrderBy(Function(n) n))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' An account MYOB does not know, answered No and mapped in frmNewCustomers to an existing
+    ''' card: its invoice is posted under the chosen card.
+    ''' </summary>
+    <Fact>
+    Public Sub UnknownAccountMappedToAnExistingCardIsPostedUnderThatCard()
+        Ui.Run(Sub()
+                   UseTempConfigFolder()
+                   UseOdbcMyob()
+                   SaveApiSettings("today")
+                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
+                   Dim form = OpenImportForm()
+                   Field(form, "dtFrom").Value = Date.Today.AddDays(-40)
+                   Field(form, "dtTo").Value = Date.Today.AddDays(-40)
+                   Field(form, "rbSelected").Checked = True
+                   Messages.Clear()
+                   Answers.Enqueue(DialogResult.No)
+                   AutotaskKit.AnswerNewCustomer("Blue Sky Consulting")
+                   Click(form, "cmdImport")
+                   form.Close()
+                   Assert.StartsWith("The customer Harbour Cafe does not exist in MYOB.", Messages.Single())
+                   Dim rows = AutotaskKit.Rows("Import_Service_Sales")
+                   CloseMyobConnection()
+                   Assert.Equal({"7005"}, rows.Select(Function(r) CStr(r("InvoiceNumber"))))
+                   Assert.Equal({"Blue Sky Consulting"}, rows.Select(Function(r) CStr(r("CoLastName"))), StringComparer.OrdinalIgnoreCase)
                End Sub)
     End Sub
 

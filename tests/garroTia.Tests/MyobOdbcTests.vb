@@ -49,6 +49,7 @@ Public Class MyobOdbcTests
                    gstrGSTcode = "GST"
                    gstrCustomer = "Harbour Lights Cafe"
                    gstrAddr1 = "3 Pier Street"
+                   gstrAddr2 = ""
                    gstrCity = "Fremantle"
                    gstrState = "WA"
                    gstrPostCode = "6160"
