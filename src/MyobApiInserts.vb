@@ -62,42 +62,24 @@ Partial Public Class MyobApi
                 newInvoiceLine.Description = invoiceItem.Description
                 newInvoiceLine.Total = invoiceItem.ExTaxAmount
 
-                Dim acc As New AccountLink
                 If stopImport = True Then
                     Return False
                 End If
                 Dim account As Account = GetApiAccount(invoiceItem.AccountNumber)
                 If IsNothing(account) Then
-                    Dim msg As String = "Please provide account number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide account number")
                     Return False
                 End If
-                acc.UID = account.UID
-                newInvoiceLine.Account = acc
+                newInvoiceLine.Account = New AccountLink With {.UID = account.UID}
 
-                Dim _taxCodelink = New TaxCodeLink()
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
                 newInvoiceLines.Add(newInvoiceLine)
 
@@ -181,37 +163,21 @@ Partial Public Class MyobApi
                 End If
                 Dim activity As Activity = GetApiActivity(invoiceItem.ActivityID)
                 If IsNothing(activity) Then
-                    Dim msg As String = "Please provide valid activity id"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide valid activity id")
                     Return False
                 End If
                 _activityLink.UID = activity.UID
                 _activityLink.DisplayID = activity.DisplayID
                 newInvoiceLine.Activity = _activityLink
 
-                Dim _taxCodelink = New TaxCodeLink()
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
                 newInvoiceLines.Add(newInvoiceLine)
 
@@ -297,13 +263,7 @@ Partial Public Class MyobApi
                 Dim _item As Item = GetMyobItem(invoiceItem.ItemNumber)
 
                 If IsNothing(_item) Then
-                    Dim msg As String = "Please provide valid item number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide valid item number")
                     Return False
                 End If
 
@@ -312,24 +272,14 @@ Partial Public Class MyobApi
                 _ItemLink.UID = _item.UID
                 newInvoiceLine.Item = _ItemLink
 
-                Dim _taxCodeLink = New TaxCodeLink()
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodeLink As TaxCodeLink = TaxCodeLinkOf(GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode))
+                If _taxCodeLink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodeLink.UID = _taxCodeUID.UID
-                _taxCodeLink.Code = _taxCodeUID.Code
-                _taxCodeLink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodeLink
                 invoice.FreightTaxCode = _taxCodeLink
                 newInvoiceLines.Add(newInvoiceLine)
@@ -408,42 +358,24 @@ Partial Public Class MyobApi
                 newInvoiceLine.Description = invoiceItem.Description
                 newInvoiceLine.Total = invoiceItem.ExTaxAmount
 
-                Dim acc As New AccountLink
                 If stopImport = True Then
                     Return False
                 End If
                 Dim account As Account = GetApiAccount(invoiceItem.AccountNumber)
                 If IsNothing(account) Then
-                    Dim msg As String = "Please provide account number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide account number")
                     Return False
                 End If
-                acc.UID = account.UID
-                newInvoiceLine.Account = acc
+                newInvoiceLine.Account = New AccountLink With {.UID = account.UID}
 
-                Dim _taxCodelink = New TaxCodeLink()
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
                 invoice.FreightTaxCode = _taxCodelink
                 newInvoiceLines.Add(newInvoiceLine)
@@ -521,13 +453,7 @@ Partial Public Class MyobApi
                 Dim _item As Item = GetMyobItem(invoiceItem.ItemNumber)
 
                 If IsNothing(_item) Then
-                    Dim msg As String = "Please provide valid item number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide valid item number")
                     Return False
                 End If
 
@@ -536,24 +462,14 @@ Partial Public Class MyobApi
                 _ItemLink.UID = _item.UID
                 newInvoiceLine.Item = _ItemLink
 
-                Dim _taxCodelink = New TaxCodeLink()
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetApiLoadTaxCodes(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetApiLoadTaxCodes(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
                 invoice.FreightTaxCode = _taxCodelink
                 newInvoiceLines.Add(newInvoiceLine)
@@ -614,42 +530,22 @@ Partial Public Class MyobApi
                     Return False
                 End If
 
-                Dim acc As New AccountLink
                 Dim account As Account = GetApiAccount(invoiceItem.AccountNumber)
-
                 If IsNothing(account) Then
-                    Dim msg As String = "Please provide account number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide account number")
                     Return False
                 End If
-                acc.UID = account.UID
-                newInvoiceLine.Account = acc
+                newInvoiceLine.Account = New AccountLink With {.UID = account.UID}
 
                 If stopImport = True Then
                     Return False
                 End If
 
-                Dim _taxCodelink = New TaxCodeLink()
-                Dim _taxCodeUID As TaxCode = GetApiLoadTaxCodes(invoiceItem.TaxCode)
-
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetApiLoadTaxCodes(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
 
                 newInvoiceLines.Add(newInvoiceLine)
@@ -710,42 +606,22 @@ Partial Public Class MyobApi
                     Return False
                 End If
 
-                Dim acc As New AccountLink
                 Dim account As Account = GetApiAccount(invoiceItem.AccountNumber)
-
                 If IsNothing(account) Then
-                    Dim msg As String = "Please provide account number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide account number")
                     Return False
                 End If
-                acc.UID = account.UID
-                newInvoiceLine.Account = acc
+                newInvoiceLine.Account = New AccountLink With {.UID = account.UID}
 
                 If stopImport = True Then
                     Return False
                 End If
 
-                Dim _taxCodelink = New TaxCodeLink()
-                Dim _taxCodeUID As TaxCode = GetApiLoadTaxCodes(invoiceItem.TaxCode)
-
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetApiLoadTaxCodes(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
                 invoice.FreightTaxCode = _taxCodelink
 
@@ -805,42 +681,22 @@ Partial Public Class MyobApi
                     Return False
                 End If
 
-                Dim acc As New AccountLink
                 Dim account As Account = GetApiAccount(invoiceItem.AccountNumber)
-
                 If IsNothing(account) Then
-                    Dim msg As String = "Please provide account number"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                    ShowLineError("Please provide account number")
                     Return False
                 End If
-                acc.UID = account.UID
-                newInvoiceLine.Account = acc
+                newInvoiceLine.Account = New AccountLink With {.UID = account.UID}
 
                 If stopImport = True Then
                     Return False
                 End If
 
-                Dim _taxCodelink = New TaxCodeLink()
-                Dim _taxCodeUID As TaxCode = GetApiLoadTaxCodes(invoiceItem.TaxCode)
-
-                If IsNothing(_taxCodeUID) Then
-                    Dim msg As String = "your provided tax code is not valid"
-                    If Not isServiceProcess Then
-                        MessageBox.Show(msg)
-                    Else
-                        WriteLog(msg)
-                    End If
-
+                Dim _taxCodelink As TaxCodeLink = TaxCodeLinkOf(GetApiLoadTaxCodes(invoiceItem.TaxCode))
+                If _taxCodelink Is Nothing Then
+                    ShowLineError("your provided tax code is not valid")
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
                 newInvoiceLine.TaxCode = _taxCodelink
 
                 newInvoiceLines.Add(newInvoiceLine)
@@ -918,11 +774,24 @@ Partial Public Class MyobApi
         If Not String.IsNullOrWhiteSpace(addressLine2) Then street = street & vbCrLf & addressLine2
         card.Addresses = New List(Of Address) From {New Address With {.Location = 1, .Street = street, .City = city, .State = state, .PostCode = postalCode, .Country = country, .Phone1 = phone1, .Email = eMail}}
 
-        Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(IIf(String.IsNullOrWhiteSpace(gstCode), "GST", gstCode))
-        If IsNothing(_taxCodeUID) Then
+        Return TaxCodeLinkOf(GetTaxCodeAsPerCompanyFile(IIf(String.IsNullOrWhiteSpace(gstCode), "GST", gstCode)))
+    End Function
+
+    ''' <summary>The link to a tax code of the file, or Nothing when the file has no such code.</summary>
+    Private Function TaxCodeLinkOf(ByVal taxCode As TaxCode) As TaxCodeLink
+        If IsNothing(taxCode) Then
             Return Nothing
         End If
-        Return New TaxCodeLink With {.UID = _taxCodeUID.UID, .Code = _taxCodeUID.Code, .URI = _taxCodeUID.URI}
+        Return New TaxCodeLink With {.UID = taxCode.UID, .Code = taxCode.Code, .URI = taxCode.URI}
     End Function
+
+    ''' <summary>Tells why a line can't be posted: a message box, or the log in a service run.</summary>
+    Private Sub ShowLineError(ByVal msg As String)
+        If Not isServiceProcess Then
+            MessageBox.Show(msg)
+        Else
+            WriteLog(msg)
+        End If
+    End Sub
 
 End Class
