@@ -26,7 +26,7 @@ Public Class AutotaskApi
             _client.Credentials = New System.Net.NetworkCredential(_userId, _password)
             Dim info As net.autotask.webservices6.EntityInfo() = _client.getEntityInfo()
 
-            If info Is Nothing Or info.Length = 0 Then
+            If info Is Nothing OrElse info.Length = 0 Then
                 Return False
             Else
                 Return True
