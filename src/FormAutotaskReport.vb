@@ -111,6 +111,7 @@ Public Class FormAutotaskReport
             For j = 1 To grdDetails.Columns.Count - 1
                 strCSVLine.Append(grdDetails.Rows(i).Cells(j).Value.ToString.Replace(",", "") & ",")
             Next
+            strCSVLine.Remove(strCSVLine.Length - 1, 1)
             strCSVLine.Append(Environment.NewLine)
         Next
         File.WriteAllText(SaveFileDialog.FileName, strCSVLine.ToString)
