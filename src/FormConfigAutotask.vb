@@ -47,14 +47,10 @@ Public Class FormConfigAutotask
         Dim swCodes As IO.StreamWriter
         Dim strTemp As String = ""
 
-        ' The old codes file is deleted first so that OpenOrCreate starts from an empty file.
-        ' Without the delete, a shorter list would leave old lines at the end of the file.
-        If My.Computer.FileSystem.FileExists(gstrCodesFileName) Then
-            If LogConfiguration Then WriteLog("Deleting file " & gstrCodesFileName)
-            My.Computer.FileSystem.DeleteFile(gstrCodesFileName)
-            If LogConfiguration Then WriteLog("File Deleted")
-        End If
-        fsCodes = New IO.FileStream(gstrCodesFileName, IO.FileMode.OpenOrCreate, IO.FileAccess.Write, IO.FileShare.Write)
+        ' The codes are written to a temporary file first. The old codes file is replaced only
+        ' after every row has been written, so an incomplete save leaves it as it was.
+        Dim strTempCodesFileName As String = gstrCodesFileName & ".tmp"
+        fsCodes = New IO.FileStream(strTempCodesFileName, IO.FileMode.Create, IO.FileAccess.Write, IO.FileShare.Write)
         swCodes = New IO.StreamWriter(fsCodes)
         Try
             ' Rows.Count - 2 skips the last grid row, which is the blank new-row placeholder a
@@ -123,7 +119,17 @@ Public Class FormConfigAutotask
         fsCodes.Dispose()
         ' Configure copies the control values into the globals before XML_Write and
         ' LoadConfiguration run.
-        Configure()
+        If Not Configure() Then
+            WriteLog("Configuration not saved")
+            MsgBox("Configuration not saved", MsgBoxStyle.Critical, "garroTia")
+            Exit Sub
+        End If
+        If My.Computer.FileSystem.FileExists(gstrCodesFileName) Then
+            If LogConfiguration Then WriteLog("Deleting file " & gstrCodesFileName)
+            My.Computer.FileSystem.DeleteFile(gstrCodesFileName)
+            If LogConfiguration Then WriteLog("File Deleted")
+        End If
+        My.Computer.FileSystem.MoveFile(strTempCodesFileName, gstrCodesFileName)
         If LogConfiguration Then WriteLog("XML write")
         XML_Write()
         WriteLog("Load configuration")
@@ -165,7 +171,7 @@ Public Class FormConfigAutotask
                 gstrAutoTaskDataSource = "api"
                 gstrAutoTaskApiUserName = txtWebApiUserName.Text
                 gstrAutoTaskApiPassword = txtWebApiPassword.Text
-                gstrAutoTaskApiScheduledTime = Convert.ToString(dtImportTime.Value.Ticks)
+                gstrAutoTaskApiScheduledTime = Convert.ToString(dtImportTime.Value.TimeOfDay.Ticks)
             Else
                 gstrAutoTaskDataSource = "xml"
             End If
@@ -395,9 +401,9 @@ Public Class FormConfigAutotask
         dgAllocation.CommitEdit(DataGridViewDataErrorContexts.Commit)
         c = dgAllocation.CurrentCellAddress.X
         r = dgAllocation.CurrentCellAddress.Y
-        strWorkTyp = Convert.ToString(dgAllocation.Rows(r).Cells(2).Value)
-        strRoleName = Convert.ToString(dgAllocation.Rows(r).Cells(4).Value)
         If r >= 0 Then
+            strWorkTyp = Convert.ToString(dgAllocation.Rows(r).Cells(2).Value)
+            strRoleName = Convert.ToString(dgAllocation.Rows(r).Cells(4).Value)
             ' The layout in column 2 and the current MYOB code in column 4 are passed to the
             ' picker.
             If c = 4 Then dgAllocation.Rows(r).Cells(c).Value = ShowMyobCodes(TransactionType.Sales, strWorkTyp, strRoleName)
@@ -504,6 +510,8 @@ Public Class FormConfigAutotask
             _closeOnSave = False
             SaveConfiguration()
         Catch ex As Exception
+            WriteLog("Error - " & ex.Message)
+            MsgBox("Error - " & ex.Message, MsgBoxStyle.Critical, "garroTia")
         Finally
             btnSaveOnly.Enabled = True
         End Try
