@@ -14,6 +14,7 @@ Public Class FormConfigMyob
     ''' and close.
     ''' </summary>
     Private _closeOnSave As Boolean = False
+    Private _lastSaveSucceeded As Boolean = False
     Private odbcVersion As String = "V9"
     Private _companyFileId As String = String.Empty
 
@@ -191,6 +192,7 @@ Public Class FormConfigMyob
     End Sub
 
     Private Sub SaveConfiguration()
+        _lastSaveSucceeded = False
         Try
             WriteLog("Saving MYOB Settings")
 
@@ -255,6 +257,7 @@ Public Class FormConfigMyob
             Exit Sub
         End Try
 
+        _lastSaveSucceeded = True
         ' A validation failure or exception returns earlier, so the form stays open. Save without
         ' exit shows no message.
         If _closeOnSave Then
@@ -411,7 +414,9 @@ Public Class FormConfigMyob
 
         btnSaveOnly.Enabled = True
         ' Reloading resets connectionChanged, so Test Connection works right after saving.
-        LoadConfiguration()
+        If _lastSaveSucceeded Then
+            LoadConfiguration()
+        End If
     End Sub
 
 #End Region
@@ -442,14 +447,14 @@ Public Class FormConfigMyob
             Application.DoEvents()
 
             Dim url As String = txtApiUrl.Text
-            ' A saved credential takes precedence over the text box. Typed values are used only
-            ' while nothing is saved for that field.
-            Dim strUsername As String = If(String.IsNullOrWhiteSpace(gstrMyobLiveUserId),
-                                           txtMyobLiveUserId.Text,
-                                           gstrMyobLiveUserId)
-            Dim strPassword As String = If(String.IsNullOrWhiteSpace(gstrMyobLivePassword),
-                                           txtMyobLivePassword.Text,
-                                           gstrMyobLivePassword)
+            ' A typed credential takes precedence over the saved one. Saved values are used only
+            ' while the text box for that field is blank.
+            Dim strUsername As String = If(String.IsNullOrWhiteSpace(txtMyobLiveUserId.Text),
+                                           gstrMyobLiveUserId,
+                                           txtMyobLiveUserId.Text)
+            Dim strPassword As String = If(String.IsNullOrWhiteSpace(txtMyobLivePassword.Text),
+                                           gstrMyobLivePassword,
+                                           txtMyobLivePassword.Text)
 
             Dim datasource As Object
 
