@@ -21,10 +21,10 @@ Public Class FormConfigPath
                 ' Copying is optional. When unchecked, the new folder is used as it stands, with
                 ' whatever files it already holds.
                 If chkOverWrite.Checked = True Then
-                    CopyAndOverwriteConfigFiles(txtCurrentPath.Text, txtFolder.Text)
+                    CopyAndOverwriteConfigFiles(txtCurrentPath.Text, txtFolder.Text.Trim)
                 End If
 
-                SavePath(txtFolder.Text)
+                SavePath(txtFolder.Text.Trim)
                 FormMain.MenuStrip1.Visible = True
                 LoadConfiguration()
 
