@@ -28,6 +28,7 @@ Public Class FormMain
                 CheckForNewConfigPath()
                 LoadConfiguration()
             Catch ex As Exception
+                MsgBox("Configuration could not be loaded." & Environment.NewLine & ex.Message, MsgBoxStyle.Exclamation, "Configuration")
 
             End Try
         End If
