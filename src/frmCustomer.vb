@@ -75,7 +75,7 @@ Public Class frmCustomer
 
 
         objDt1 = Myob.GetMyobInstance(gMyobType).GetDataTableByQuery(strQuery)
-        ' With no match the address globals keep earlier values; with several matches only the
+        ' With no match the address globals are cleared; with several matches only the
         ' first row is used.
         If objDt1.Rows.Count > 0 Then
             gstrAddr1 = objDt1.Rows(0).Item("StreetLine1").ToString
@@ -85,6 +85,14 @@ Public Class frmCustomer
             gstrState = objDt1.Rows(0).Item("State").ToString
             gstrPostCode = objDt1.Rows(0).Item("PostCode").ToString
             gstrCountry = objDt1.Rows(0).Item("Country").ToString
+        Else
+            gstrAddr1 = ""
+            gstrAddr2 = ""
+            gstrPhone = ""
+            gstrCity = ""
+            gstrState = ""
+            gstrPostCode = ""
+            gstrCountry = ""
         End If
         ' Set even when no address was found.
         custValid = True
