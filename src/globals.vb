@@ -227,12 +227,15 @@ Public Module globals
         End If
 
         For Each strFileName As String In Directory.GetFiles(oldPath)
-            MoveFileFromOldToNewConfigPath(Path.GetFileName(strFileName), oldPath, newPath)
+            Dim strExt As String = Path.GetExtension(strFileName).ToLower()
+            If oldPath <> strConfigFolderOld OrElse strExt = ".xml" OrElse strExt = ".csv" Then
+                MoveFileFromOldToNewConfigPath(Path.GetFileName(strFileName), oldPath, newPath)
+            End If
         Next
         If oldPath = strConfigFolderUser And File.Exists(Path.Combine(strAppStartupFolder, "ConfigurationPath.txt")) Then
             File.Delete(Path.Combine(strAppStartupFolder, "ConfigurationPath.txt"))
         End If
-        If String.IsNullOrWhiteSpace(oldPath) Then
+        If Directory.GetFileSystemEntries(oldPath).Length = 0 Then
             Directory.Delete(oldPath)
         End If
     End Sub
@@ -241,7 +244,7 @@ Public Module globals
         Dim sOldPath As String = Path.Combine(oldPath, strFileName)
         Dim sNewPath As String = Path.Combine(newPath, strFileName)
         If File.Exists(sOldPath) Then
-            File.Copy(sOldPath, sNewPath)
+            File.Copy(sOldPath, sNewPath, True)
             File.Delete(sOldPath)
         End If
     End Sub
@@ -382,7 +385,7 @@ Public Module globals
         Dim r1 As New XmlTextReader(Path.Combine(strAppDir, fName & ".xml"))
         ds.ReadXml(r1)
         r1.Close()
-        Dim rws() As DataRow = ds.Tables(0).Select("ReportImportName ='" & reportName.Trim().ToUpper() & "'")
+        Dim rws() As DataRow = ds.Tables(0).Select("ReportImportName ='" & reportName.Trim().ToUpper().Replace("'", "''") & "'")
         Return (rws.Length > 0)
     End Function
 
@@ -470,7 +473,7 @@ Public Module globals
         If reportName.Trim() <> "" Then
             Dim t As New DataTable()
             t = ds.Tables(0).Clone()
-            Dim rows() As DataRow = ds.Tables(0).Select("ReportImportName <>'" & reportName.Trim().ToUpper() & "'")
+            Dim rows() As DataRow = ds.Tables(0).Select("ReportImportName <>'" & reportName.Trim().ToUpper().Replace("'", "''") & "'")
             If rows.Length > 0 Then
                 For i As Integer = 0 To rows.Length - 1
                     t.Rows.Add(rows(i).ItemArray)
@@ -496,7 +499,7 @@ Public Module globals
         If reportName.Trim() <> "" Then
             Dim res As New DataTable()
             res = ds.Tables(0).Clone()
-            Dim rows() As DataRow = ds.Tables(0).Select("ReportImportName ='" & reportName.Trim().ToUpper() & "'")
+            Dim rows() As DataRow = ds.Tables(0).Select("ReportImportName ='" & reportName.Trim().ToUpper().Replace("'", "''") & "'")
             For i As Integer = 0 To rows.Length - 1
                 res.Rows.Add(rows(i).ItemArray)
                 res.AcceptChanges()
@@ -1189,6 +1192,8 @@ Public Module globals
         Catch ex As Exception
             FormMain.MainStatus.Text = ("Error - " & ex.Message)
             WriteLog("Error - " & ex.Message)
+        Finally
+            r.Close()
         End Try
 
         If File.Exists(gstrCodesFileName) Then
@@ -1222,6 +1227,8 @@ Public Module globals
                             WriteLog("Default layout " & gstrDefault)
                         End If
                     Else
+                        strItemCode = "" : strLayout = "" : strWorkType = "" : strDelStat = "" : strCode = "" : strColumn6 = ""
+                        blnISExtendedPrice = False : blnISDefault = False
                         If strValues.Length > 0 Then strItemCode = strValues(0)
                         If strValues.Length > 1 Then strLayout = strValues(1)
                         If strValues.Length > 2 Then strWorkType = strValues(2)
@@ -1525,11 +1532,13 @@ Public Module globals
     Public Function ReadXMLFileToDT(ByVal fName As String) As DataTable
         Try
             Dim isf As IsolatedStorageFile = IsolatedStorageFile.GetStore(IsolatedStorageScope.Machine, Nothing, Nothing)
-            Dim fs As IsolatedStorageFileStream = New IsolatedStorageFileStream(fName, FileMode.Open, FileAccess.Read, isf)
-            Dim sr As StreamReader = New StreamReader(fs)
-            Dim dt As DataTable = New DataTable
-            dt.ReadXml(sr)
-            Return dt
+            Using fs As IsolatedStorageFileStream = New IsolatedStorageFileStream(fName, FileMode.Open, FileAccess.Read, isf)
+                Using sr As StreamReader = New StreamReader(fs)
+                    Dim dt As DataTable = New DataTable
+                    dt.ReadXml(sr)
+                    Return dt
+                End Using
+            End Using
         Catch ex As Exception
             Return Nothing
         End Try
@@ -1566,12 +1575,13 @@ Public Module globals
         myDS.Tables.Add(DecryptDataTable(ITConfigFileName).Copy())
         myDS.AcceptChanges()
         Dim strConnectionString As String = "Data Source=" & myDS.Tables(0).Rows(0).Item("Server").ToString() & ";Initial Catalog=" & myDS.Tables(0).Rows(0).Item("Database").ToString() & ";User ID=" & myDS.Tables(0).Rows(0).Item("Username").ToString() & ";Password=" & myDS.Tables(0).Rows(0).Item("Password").ToString()
-        Dim dbConn As SqlConnection = New SqlConnection(strConnectionString)
-        dbConn.Open()
-        Dim dbCmd As SqlCommand = New SqlCommand(sqlString, dbConn)
-        dbCmd.ExecuteNonQuery()
-        dbConn.Close()
-        dbConn.Dispose()
+        Using dbConn As SqlConnection = New SqlConnection(strConnectionString)
+            dbConn.Open()
+            Dim dbCmd As SqlCommand = New SqlCommand(sqlString, dbConn)
+            dbCmd.ExecuteNonQuery()
+            dbConn.Close()
+            dbConn.Dispose()
+        End Using
 
     End Sub
 
@@ -1593,6 +1603,8 @@ Public Module globals
                 Dim OdbcDA As OdbcDataAdapter = New OdbcDataAdapter(qryString, gconodbc)
                 OdbcDA.Fill(myDT)
             Catch ex As Exception
+                WriteLog("Error - " & ex.Message)
+                Return Nothing
             Finally
                 globals.CloseMyobConnection()
             End Try
@@ -1633,7 +1645,7 @@ Public Module globals
                 trn.Commit()
 
             Catch ex As OdbcException
-                trn.Rollback()
+                If Not trn Is Nothing Then trn.Rollback()
                 MessageBox.Show(GetADONETError(ex))
                 MsgBox(cmdString)
                 If Not gblnImport Then
@@ -1673,7 +1685,7 @@ Public Module globals
         tripleDesProvider.Key = byteKey
         tripleDesProvider.Mode = CipherMode.ECB
 
-        byteValue = System.Text.ASCIIEncoding.ASCII.GetBytes(Data)
+        byteValue = System.Text.Encoding.UTF8.GetBytes(Data)
 
         Dim strEncrypt As String
 
@@ -1697,7 +1709,7 @@ Public Module globals
 
         byteValue = Convert.FromBase64String(Data)
         Dim strDecrypt As String
-        strDecrypt = System.Text.ASCIIEncoding.ASCII.GetString(tripleDesProvider.CreateDecryptor().TransformFinalBlock(byteValue, 0, byteValue.Length))
+        strDecrypt = System.Text.Encoding.UTF8.GetString(tripleDesProvider.CreateDecryptor().TransformFinalBlock(byteValue, 0, byteValue.Length))
 
         Return strDecrypt
 
