@@ -311,7 +311,7 @@ Public Class FormITQuoter
                 xmlDs.ReadXml(xmlTr)
                 xmlTr.Close()
 
-                Dim results = xmlDs.Tables(0).Select("SupplierSource='" & mstrCustName & "'")
+                Dim results = xmlDs.Tables(0).Select("SupplierSource='" & mstrCustName.Replace("'", "''") & "'")
                 If results.Length > 0 Then
                     Dim cust As Supplier = objMyob.GetSupplier(Convert.ToString(results(0)("SupplierMYOB")))
                     If cust IsNot Nothing Then
