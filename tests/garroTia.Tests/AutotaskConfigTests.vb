@@ -42,12 +42,18 @@ Public Class AutotaskConfigTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    AutotaskKit.SaveMyobSettings()
+                   Dim codes = "Hardware,Role Name,Item,To Be Printed,HW-100,False,Z,True" & vbCrLf
+                   File.WriteAllText(gstrCodesFileName, codes)
                    Dim f = OpenConfig()
                    ' The picker is cancelled, which keeps the row's (empty) code.
                    AddRow(f, "Remote Support", "Allocation Code Name", "Service", Nothing)
                    Click(f, "btnSaveOnly")
                    Assert.Equal({"Please provide a MYOB Code!"}, Messages)
                    Assert.False(File.Exists(gstrConfigFileName))
+                   ' A saved row whose code is cleared is refused too, and the saved codes stay.
+                   f.dgAllocation(4, 0).Value = ""
+                   Click(f, "btnSaveOnly")
+                   Assert.Equal(codes, File.ReadAllText(gstrCodesFileName))
                    f.Close()
                End Sub)
     End Sub

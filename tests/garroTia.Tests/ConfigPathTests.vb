@@ -73,4 +73,34 @@ Public Class ConfigPathTests
                            End Sub)
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' CheckForNewConfigPath, as FormMain runs it at start, moves the files of an earlier folder (the
+    ''' program's own folder or the roaming one) into the config folder, over files of the same name.
+    ''' From the program's folder only the .xml and .csv files move; an emptied folder is removed.
+    ''' </summary>
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub SettingsOfAnEarlierFolderMoveToTheConfigFolder(programFolder As Boolean)
+        Dim prev = strConfigFolderPrev, old = strConfigFolderOld
+        Try
+            Dim current = UseTempConfigFolder()
+            Dim earlier = Directory.CreateDirectory(current & "Earlier").FullName
+            strConfigFolderPrev = If(programFolder, current & "None", earlier)
+            strConfigFolderOld = If(programFolder, earlier, current & "None")
+            For Each f In {"MYImportParameters.xml", "Hashtable.csv", "garroTia.exe"}
+                File.WriteAllText(Path.Combine(earlier, f), "earlier")
+            Next
+            File.WriteAllText(Path.Combine(current, "Hashtable.csv"), "current")
+            CheckForNewConfigPath()
+            Assert.Equal("earlier", File.ReadAllText(Path.Combine(current, "MYImportParameters.xml")))
+            Assert.Equal("earlier", File.ReadAllText(Path.Combine(current, "Hashtable.csv")))
+            Assert.Equal(programFolder, File.Exists(Path.Combine(earlier, "garroTia.exe")))
+            Assert.Equal(programFolder, Directory.Exists(earlier))
+        Finally
+            strConfigFolderPrev = prev
+            strConfigFolderOld = old
+        End Try
+    End Sub
 End Class

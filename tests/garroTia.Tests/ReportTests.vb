@@ -29,6 +29,7 @@ Public Class ReportTests
                    Dim lines = File.ReadAllLines(csv)
                    Assert.Contains("EXPORT - ", lines(0))
                    Assert.Equal(5, lines.Length)
+                   Assert.Equal(lines(2).Split(","c).Length, lines(3).Split(","c).Length)
                    Assert.Contains(",Acme Pty Ltd,", lines(3))
                    Assert.Contains(",240,", lines(4))
 

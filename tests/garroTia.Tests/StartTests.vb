@@ -18,21 +18,28 @@ Public Class StartTests
                    UseTempConfigFolder()
                    gstrAutoTaskDataSource = "api"
                    gstrAutoTaskApiUserName = "user@example.com"
+                   gstrAutoTaskApiPassword = "pässwörd"
                    gstrAutoTaskApiImportDuration = "Last Week"
                    gblnShowContact = True
                    gstrInvoiceNbTag = "INV"
                    XML_Write()
+                   ' A line with fewer fields after the default line is not the default.
+                   File.WriteAllLines(gstrCodesFileName, {"Hardware,Role Name,Item,To Be Printed,HW-100,False,Z,True", "Remote Support,Allocation Code Name,Service"})
                    gstrAutoTaskDataSource = "xml"
                    gstrAutoTaskApiUserName = ""
+                   gstrAutoTaskApiPassword = ""
                    gstrAutoTaskApiImportDuration = ""
                    gblnShowContact = False
                    gstrInvoiceNbTag = ""
                    LoadConfiguration()
                    Assert.Equal("api", gstrAutoTaskDataSource)
                    Assert.Equal("user@example.com", gstrAutoTaskApiUserName)
+                   Assert.Equal("pässwörd", gstrAutoTaskApiPassword)
                    Assert.Equal("Last Week", gstrAutoTaskApiImportDuration)
                    Assert.True(gblnShowContact)
                    Assert.Equal("INV", gstrInvoiceNbTag)
+                   Assert.Equal({"HW-100", "Item"}, {gstrDefault, gstrLayoutType})
+                   Assert.False(DirectCast(ghstItems("Remote Support"), MyobLayoutAndCode).isDefault)
                End Sub)
     End Sub
 End Class
