@@ -15,7 +15,7 @@ Module AutotaskService
     ReadOnly XsiNs As XNamespace = "http://www.w3.org/2001/XMLSchema-instance"
     ReadOnly XsdNs As XNamespace = "http://www.w3.org/2001/XMLSchema"
     ReadOnly AtwsNs As XNamespace = "http://autotask.net/ATWS/v1_5/"
-    ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+    ReadOnly Invariant As CultureInfo = CultureInfo.InvariantCulture
     Private user, pass, dataFile As String
 
     Function Main(args As String()) As Integer
@@ -27,7 +27,7 @@ Module AutotaskService
         pass = args(2)
         dataFile = Path.GetFullPath(args(3))
         Dim listener As New HttpListener()
-        listener.Prefixes.Add("http://127.0.0.1:" & Integer.Parse(args(0), Inv) & "/")
+        listener.Prefixes.Add("http://127.0.0.1:" & Integer.Parse(args(0), Invariant) & "/")
         listener.Start()
         Do
             Dim ctx = listener.GetContext()
@@ -35,7 +35,7 @@ Module AutotaskService
                 Serve(ctx)
             Catch ex As Exception
                 Try
-                    Reply(ctx, 500, New XElement(SoapNs + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message)))
+                    Reply(ctx, HttpStatusCode.InternalServerError, New XElement(SoapNs + "Fault", New XElement("faultcode", "soap:Server"), New XElement("faultstring", ex.Message)))
                 Catch
                 End Try
             End Try
@@ -49,18 +49,18 @@ Module AutotaskService
         End Using
         If Not Authorized(ctx.Request.Headers("Authorization")) Then
             ctx.Response.AddHeader("WWW-Authenticate", "Basic realm=""ATWS""")
-            Reply(ctx, 401, Nothing)
+            Reply(ctx, HttpStatusCode.Unauthorized, Nothing)
             Return
         End If
         If ctx.Request.HttpMethod <> "POST" Then
-            Reply(ctx, 405, Nothing)
+            Reply(ctx, HttpStatusCode.MethodNotAllowed, Nothing)
             Return
         End If
         Dim op = XDocument.Parse(body).Root.Element(SoapNs + "Body").Elements().First()
         Select Case op.Name.LocalName.ToLowerInvariant()
-            Case "getentityinfo" : Reply(ctx, 200, GetEntityInfo())
-            Case "query" : Reply(ctx, 200, Query(op))
-            Case Else : Reply(ctx, 500, New XElement(SoapNs + "Fault", New XElement("faultcode", "soap:Client"),
+            Case "getentityinfo" : Reply(ctx, HttpStatusCode.OK, GetEntityInfo())
+            Case "query" : Reply(ctx, HttpStatusCode.OK, Query(op))
+            Case Else : Reply(ctx, HttpStatusCode.InternalServerError, New XElement(SoapNs + "Fault", New XElement("faultcode", "soap:Client"),
                                                      New XElement("faultstring", "Operation not offered: " & op.Name.LocalName)))
         End Select
     End Sub
@@ -74,8 +74,8 @@ Module AutotaskService
         End Try
     End Function
 
-    Sub Reply(ctx As HttpListenerContext, status As Integer, content As XElement)
-        ctx.Response.StatusCode = status
+    Sub Reply(ctx As HttpListenerContext, status As HttpStatusCode, content As XElement)
+        ctx.Response.StatusCode = CInt(status)
         If content IsNot Nothing Then
             Dim envelope As New XElement(SoapNs + "Envelope",
                 New XAttribute(XNamespace.Xmlns + "soap", SoapNs), New XAttribute(XNamespace.Xmlns + "xsi", XsiNs),
@@ -124,7 +124,7 @@ Module AutotaskService
 
     Function ToWire(e As XElement) As XElement
         Dim x As New XElement(AtwsNs + "Entity", New XAttribute(XsiNs + "type", e.Name.LocalName),
-                              New XElement(AtwsNs + "id", New XAttribute(XsiNs + "type", "xsd:long"), Long.Parse(e.Attribute("id").Value, Inv)))
+                              New XElement(AtwsNs + "id", New XAttribute(XsiNs + "type", "xsd:long"), Long.Parse(e.Attribute("id").Value, Invariant)))
         For Each f In e.Elements()
             x.Add(New XElement(AtwsNs + f.Name.LocalName, New XAttribute(XsiNs + "type", "xsd:" & FieldType(f)), FieldValue(f)))
         Next
@@ -139,8 +139,8 @@ Module AutotaskService
     Function FieldValue(f As XElement) As String
         Dim m = Regex.Match(f.Value.Trim(), "^today([+-]\d+)?$", RegexOptions.IgnoreCase)
         If FieldType(f) = "dateTime" AndAlso m.Success Then
-            Dim days = If(m.Groups(1).Success, Integer.Parse(m.Groups(1).Value, Inv), 0)
-            Return Date.Today.AddDays(days).ToString("yyyy-MM-dd'T'HH:mm:ss", Inv)
+            Dim days = If(m.Groups(1).Success, Integer.Parse(m.Groups(1).Value, Invariant), 0)
+            Return Date.Today.AddDays(days).ToString("yyyy-MM-dd'T'HH:mm:ss", Invariant)
         End If
         Return f.Value
     End Function
@@ -181,9 +181,9 @@ Module AutotaskService
         Dim c As Integer
         Select Case type
             Case "string" : c = String.Compare(text.Trim(), value, StringComparison.OrdinalIgnoreCase)
-            Case "dateTime" : c = Date.Parse(text, Inv).CompareTo(QueryDate(value))
+            Case "dateTime" : c = Date.Parse(text, Invariant).CompareTo(QueryDate(value))
             Case "boolean" : c = Boolean.Parse(text).CompareTo(value = "1" OrElse value.Equals("true", StringComparison.OrdinalIgnoreCase))
-            Case Else : c = Decimal.Parse(text, NumberStyles.Float, Inv).CompareTo(Decimal.Parse(value, NumberStyles.Float, Inv))
+            Case Else : c = Decimal.Parse(text, NumberStyles.Float, Invariant).CompareTo(Decimal.Parse(value, NumberStyles.Float, Invariant))
         End Select
         Return {c = 0, c <> 0, c > 0, c < 0, c >= 0, c <= 0}(k)
     End Function
@@ -192,7 +192,7 @@ Module AutotaskService
     ' anything else is read as an invariant date such as 2024-03-18.
     Function QueryDate(value As String) As Date
         Dim m = Regex.Match(value, "^(\d{1,2})\D(\d{1,2})\D(\d{4})(.*)$")
-        If m.Success Then value = String.Format(Inv, "{0}-{1:00}-{2:00}{3}", m.Groups(3).Value, Integer.Parse(m.Groups(1).Value, Inv), Integer.Parse(m.Groups(2).Value, Inv), m.Groups(4).Value)
-        Return Date.Parse(value, Inv)
+        If m.Success Then value = String.Format(Invariant, "{0}-{1:00}-{2:00}{3}", m.Groups(3).Value, Integer.Parse(m.Groups(1).Value, Invariant), Integer.Parse(m.Groups(2).Value, Invariant), m.Groups(4).Value)
+        Return Date.Parse(value, Invariant)
     End Function
 End Module

@@ -12,7 +12,7 @@ Public Class MyobOdbcTests
                    Click(main, "MYOBToolStripMenuItem")
                    Dim form = Global.garroTia.My.MyProject.Forms.FormConfigMyob
                    Try
-                       Field(form, "cboMyobType").SelectedIndex = 0
+                       Field(form, "cboMyobType").SelectedIndex = MyobType.MyobOdbc
                        Field(form, "cboCountry").SelectedValue = "AUS"
                        Field(form, "cboODBCVersion").SelectedValue = "MYOAU2011"
                        Field(form, "txtDatabaseLocation").Text = file
@@ -38,7 +38,7 @@ Public Class MyobOdbcTests
                End Sub)
     End Sub
 
-    ''' <summary>Through either MYOB stand-in (issues 3 and 4).</summary>
+    ''' <summary>Through either MYOB stand-in (ODBC and the local AccountRight API).</summary>
     <Theory>
     <InlineData(MyobType.MyobOdbc)>
     <InlineData(MyobType.MyobApiLocal)>
