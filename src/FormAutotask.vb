@@ -306,16 +306,15 @@ headerskip:
     Private Sub Importit()
         If stopImport Then Exit Sub
         Dim totalIncTax As Decimal
-        Dim mySOB As Decimal
+        Dim decQuantity As Decimal
         Dim dblamountEntered As Decimal
         Dim totalCalculatedAmount As Decimal
         Dim myobItemPrice As Decimal
         Dim myobItemPriceIncTax As Decimal
         Dim gst As Decimal
-        Dim dblGSTCode As String
+        Dim strGSTCode As String
         Dim imported As Boolean
         Dim CustNum As Integer = 0
-        Dim strArrSploader = ""
         Dim strAddr1 As String = ""
         Dim strAddr2 As String = ""
         Dim strAddr3 As String = ""
@@ -353,7 +352,7 @@ headerskip:
         Dim strTicketDescription As String = ""
         Dim strTicketNumber As String
         Dim strTicketTitle As String = ""
-        Dim strHourlyBillingRateDec As Decimal
+        Dim decHourlyBillingRate As Decimal
         Dim strStatus As String
 
         ' Used as the sale category, limited to 15 characters.
@@ -583,7 +582,7 @@ headerskip:
             strComment = "'" & strComment & "'"
         End If
 
-        mySOB = Nothing
+        decQuantity = Nothing
         myobItemPrice = Nothing
         exprice = Nothing
         totalIncTax = Nothing
@@ -693,12 +692,12 @@ headerskip:
         If String.IsNullOrEmpty(mstrBillableHours) Then mstrBillableHours = "0"
         ' Hours are rounded to two places. When they round to zero the quantity is used instead,
         ' and a quantity that fails to parse leaves zero.
-        mySOB = Math.Round(CDec(mstrBillableHours), 2)
+        decQuantity = Math.Round(CDec(mstrBillableHours), 2)
 
-        If mySOB = 0 Then
-            Decimal.TryParse(mstrQuantity, mySOB)
+        If decQuantity = 0 Then
+            Decimal.TryParse(mstrQuantity, decQuantity)
         End If
-        Decimal.TryParse(mstrHourlyBillingRate, strHourlyBillingRateDec)
+        Decimal.TryParse(mstrHourlyBillingRate, decHourlyBillingRate)
         Decimal.TryParse(mstrExtendedPrice, exprice)
         ' Contract type 4 lines with a zero extended price are dropped unless gblnSavePrepaidNull
         ' is set, in which case they are kept with zero quantity and gross. A dropped line is also
@@ -708,7 +707,7 @@ headerskip:
                 If gblnSavePrepaidNull = False Then
                     Exit Sub
                 Else
-                    mySOB = Nothing
+                    decQuantity = Nothing
                     mstrGrossAmount = "0"
                 End If
             End If
@@ -736,12 +735,12 @@ headerskip:
         ' Unit price is gross divided by quantity, e.g. 150.00 over 1.5 hours gives 100.00. A
         ' positive gross with zero quantity is posted as one unit at the full gross. A zero or
         ' negative gross gives a unit price of zero.
-        If myobGross > 0 And mySOB > 0 Then
-            myobItemPrice = Math.Round(myobGross / mySOB, 2)
+        If myobGross > 0 And decQuantity > 0 Then
+            myobItemPrice = Math.Round(myobGross / decQuantity, 2)
 
-        ElseIf myobGross > 0 And mySOB = 0 Then
-            mySOB = 1
-            myobItemPrice = Math.Round(myobGross / mySOB, 2)
+        ElseIf myobGross > 0 And decQuantity = 0 Then
+            decQuantity = 1
+            myobItemPrice = Math.Round(myobGross / decQuantity, 2)
         Else
             myobItemPrice = Nothing
         End If
@@ -775,9 +774,9 @@ headerskip:
 
 
         If gstrCountryDB = "AUS" Then
-            dblGSTCode = "GST"
+            strGSTCode = "GST"
         Else
-            dblGSTCode = "S15"
+            strGSTCode = "S15"
         End If
 
         ' A blank delivery status defaults to "P".
@@ -819,8 +818,8 @@ headerskip:
             miscInv.ExTaxAmount = myobGross
             miscInv.IncTaxAmount = totalIncTax
             miscInv.Memo = strStatus
-            miscInv.TaxCode = dblGSTCode
-            miscInv.FreightTaxCode = dblGSTCode
+            miscInv.TaxCode = strGSTCode
+            miscInv.FreightTaxCode = strGSTCode
             miscInv.SalespersonLastName = strSalespersonLastName
             miscInv.SalespersonFirstName = strSalespersonFirstName
             miscInv.GSTAmount = gst
@@ -850,7 +849,7 @@ headerskip:
             itemInv.PurchaseNumber = mstrCustPurOrdNum
             itemInv.ItemNumber = strItemNumber
             itemInv.DeliveryStatus = GetDeliveryStatus(strDelStat)
-            itemInv.Quantity = mySOB
+            itemInv.Quantity = decQuantity
             itemInv.Description = strComment
             itemInv.exTaxPrice = myobItemPrice
             itemInv.IncTaxPrice = myobItemPriceIncTax
@@ -861,7 +860,7 @@ headerskip:
             itemInv.Memo = strStatus
             itemInv.SalespersonLastName = strSalespersonLastName
             itemInv.SalespersonFirstName = strSalespersonFirstName
-            itemInv.TaxCode = dblGSTCode
+            itemInv.TaxCode = strGSTCode
             itemInv.NonGSTLCTAmount = 0
             itemInv.GSTAmount = gst
             itemInv.SaleStatus = "I"
@@ -869,7 +868,7 @@ headerskip:
             itemInv.LCTAmount = 0
             itemInv.FreightExTaxAmount = 0
             itemInv.FreightIncTaxAmount = 0
-            itemInv.FreightTaxCode = dblGSTCode
+            itemInv.FreightTaxCode = strGSTCode
             itemInv.FreightNonGSTLCTAmount = 0
             itemInv.FreightGSTAmount = 0
             itemInv.FreightLCTAmount = 0
@@ -897,8 +896,8 @@ headerskip:
             proInvoice.IncTaxAmount = totalIncTax
             proInvoice.Comment = strActivityComment
             proInvoice.Memo = strStatus
-            proInvoice.TaxCode = dblGSTCode
-            proInvoice.FreightTaxCode = dblGSTCode
+            proInvoice.TaxCode = strGSTCode
+            proInvoice.FreightTaxCode = strGSTCode
             proInvoice.SalespersonLastName = strSalespersonLastName
             proInvoice.SalespersonFirstName = strSalespersonFirstName
             proInvoice.GSTAmount = gst
@@ -923,7 +922,7 @@ headerskip:
             timeInvoice.CustomersNumber = strCustPurOrdNum
             timeInvoice.PurchaseNumber = mstrCustPurOrdNum
             timeInvoice.DeliveryStatus = GetDeliveryStatus(strDelStat)
-            timeInvoice.HoursUnits = mySOB
+            timeInvoice.HoursUnits = decQuantity
 
             timeInvoice.Rate = mstrHourlyBillingRate
             timeInvoice.ActivityID = strItemNumber
@@ -931,8 +930,8 @@ headerskip:
             timeInvoice.IncTaxAmount = totalIncTax
             timeInvoice.Comment = strActivityComment
             timeInvoice.Memo = strStatus
-            timeInvoice.TaxCode = dblGSTCode
-            timeInvoice.FreightTaxCode = dblGSTCode
+            timeInvoice.TaxCode = strGSTCode
+            timeInvoice.FreightTaxCode = strGSTCode
             timeInvoice.SalespersonLastName = strSalespersonLastName
             timeInvoice.SalespersonFirstName = strSalespersonFirstName
             timeInvoice.GSTAmount = gst
@@ -968,7 +967,7 @@ headerskip:
             serviceIn.Memo = strStatus
             serviceIn.SalespersonLastName = strSalespersonLastName
             serviceIn.SalespersonFirstName = strSalespersonFirstName
-            serviceIn.TaxCode = dblGSTCode
+            serviceIn.TaxCode = strGSTCode
             serviceIn.NonGSTLCTAmount = 0
             serviceIn.GSTAmount = gst
             serviceIn.SaleStatus = "I"
@@ -976,7 +975,7 @@ headerskip:
             serviceIn.LCTAmount = 0
             serviceIn.FreightExTaxAmount = 0
             serviceIn.FreightIncTaxAmount = 0
-            serviceIn.FreightTaxCode = dblGSTCode
+            serviceIn.FreightTaxCode = strGSTCode
             serviceIn.FreightNonGSTLCTAmount = 0
             serviceIn.FreightGSTAmount = 0
             serviceIn.FreightLCTAmount = 0
@@ -998,7 +997,7 @@ headerskip:
         strAddr4 = ""
         strCo_Last_Name = ""
         strInvoiceDate = ""
-        mySOB = Nothing
+        decQuantity = Nothing
         strComment = ""
         strItemNumber = ""
         strQuantity = ""
@@ -1197,7 +1196,7 @@ headerskip:
         Return reportParams
     End Function
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormAutotask_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         InvoiceDateOrder.Text = "Ascending"
         LoadMyobSettings()
         LoadConfiguration()
@@ -1577,7 +1576,7 @@ headerskip:
     ''' Saves settings with XML_Write and closes the connection. stopImport is cleared so the next
     ''' run starts unaborted.
     ''' </summary>
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormAutotask_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         FormMain.MainStatus.Text = ""
         stopImport = False
         XML_Write()
@@ -1618,8 +1617,8 @@ headerskip:
 
     Private Sub btnAbort_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAbort.Click
         'When an abort is scheduled, stopImport is set to True.
-        'Any MyobFactory Library function, or Custom "User Defined Functions" should test for stopImport, and promptly exit.
-        'Once an abort is scheduled, the Cancel button is disabled until the abort and cleanup is complete.
+        'Any Myob (MyobOdbc or MyobApi) method, or Custom "User Defined Functions" should test for stopImport, and promptly exit.
+        'Once an abort is scheduled, the Abort button is disabled until the abort and cleanup is complete.
 
         If MsgBox("Are you sure want to abort the import process?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             ' stopImport is checked by the read loop, Importit and commitData, so the import stops

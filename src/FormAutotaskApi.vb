@@ -326,7 +326,7 @@ Public Class FormAutotaskApi
         Dim dtInvoiceDate As Date
         Dim dtItemDate As Date
         Dim strGSTCode As String
-        Dim intRemark As Integer = 0
+        Dim intCommaPos As Integer = 0
         Dim bolDefault As Boolean
         Dim bolIsExtendedPrice As Boolean
         Dim ml As intoInvoice
@@ -343,13 +343,13 @@ Public Class FormAutotaskApi
         Dim str As String = ""
         Dim strInvoiceMemo As String
         Dim stsLayout As String = ""
-        Dim salesPeron As String = ""
-        Dim stsSPFName As String = ""
+        Dim strContactLastName As String = ""
+        Dim strContactFirstName As String = ""
         Dim strCategory As String = ""
         Dim strInvoiceNum As String = ""
-        Dim svr As String = ""
+        Dim strTicket As String = ""
         Dim strTransType As String = ""
-        Dim strRange As String = ""
+        Dim strItemDate As String = ""
         Dim Desc As String = ""
         Dim strDetailDesc As String = ""
         Dim strSummaryNotesHeader As String = ""
@@ -376,13 +376,13 @@ Public Class FormAutotaskApi
         Me.Refresh()
         Application.DoEvents()
         ' Write Sales Journal Line Item detail record
-        strRange = Microsoft.VisualBasic.Left(mstrItemDate, 10)
+        strItemDate = Microsoft.VisualBasic.Left(mstrItemDate, 10)
         If LogConfiguration Then
-            WriteLog("Converting date mstrItemDate " & strRange)
+            WriteLog("Converting date mstrItemDate " & strItemDate)
         End If
         ' The first 10 characters are converted using the current culture. An unparseable date
         ' throws, and GetInvoiceDetail then stops the run.
-        dtItemDate = CType(strRange, Date)
+        dtItemDate = CType(strItemDate, Date)
         If LogConfiguration Then
             WriteLog("date is  " & dtItemDate.ToString)
         End If
@@ -391,19 +391,19 @@ Public Class FormAutotaskApi
         ' The description is built from ticket parts unless the cost-description option is on and
         ' a cost description exists. In that case the cost description is used alone.
         If Not gblnCostDescription Or String.IsNullOrEmpty(mstrCostDescription) Then
-            svr = mstrTicket
-            svr = svr.Replace(vbTab, " ")
-            svr = svr.Replace(vbCr, " ")
-            svr = svr.Replace(Chr(34), " ")
-            svr = svr.Replace("'", "''")
+            strTicket = mstrTicket
+            strTicket = strTicket.Replace(vbTab, " ")
+            strTicket = strTicket.Replace(vbCr, " ")
+            strTicket = strTicket.Replace(Chr(34), " ")
+            strTicket = strTicket.Replace("'", "''")
             Dim ticketTitle As String = ""
             Dim ticketNumber As String = ""
             If gblnTicketTitle And mstrTicketTitle.Length > 0 Then
                 ticketTitle = IIf(gblnLabelTicketTitle, "Ticket Title: ", "") & mstrTicketTitle
             End If
 
-            If gblnTicketNumber And svr.Length > 0 Then
-                ticketNumber = IIf(gblnLabelTicketNumber, "Ticket Number: ", "") & "[" & svr & "]"
+            If gblnTicketNumber And strTicket.Length > 0 Then
+                ticketNumber = IIf(gblnLabelTicketNumber, "Ticket Number: ", "") & "[" & strTicket & "]"
             End If
             If ticketTitle.Length > 0 Then
                 Desc = ticketTitle
@@ -421,26 +421,26 @@ Public Class FormAutotaskApi
                 ' Splits at the first comma and shows the parts as first then last. For example,
                 ' "Last, First" gives " Contact:  First Last". A value without a comma leaves both
                 ' parts empty.
-                intRemark = InStr(1, (mstrContact), ",")
-                If intRemark > 0 Then
-                    salesPeron = Microsoft.VisualBasic.Left(mstrContact, intRemark - 1)
-                    salesPeron = salesPeron.Replace("'", "''")
-                    stsSPFName = Mid(mstrContact, intRemark + 1)
-                    stsSPFName = stsSPFName.Replace("'", "''")
+                intCommaPos = InStr(1, (mstrContact), ",")
+                If intCommaPos > 0 Then
+                    strContactLastName = Microsoft.VisualBasic.Left(mstrContact, intCommaPos - 1)
+                    strContactLastName = strContactLastName.Replace("'", "''")
+                    strContactFirstName = Mid(mstrContact, intCommaPos + 1)
+                    strContactFirstName = strContactFirstName.Replace("'", "''")
                 End If
                 If Len(Desc) > 0 Then
                     Desc = Desc & ", "
                 End If
-                Desc = Desc & " Contact: " & stsSPFName & " " & salesPeron
+                Desc = Desc & " Contact: " & strContactFirstName & " " & strContactLastName
             End If
             If gblnShowEngineer And mstrResourceName.Length > 0 Then
                 ' Splits at the first comma like the contact. A name without a comma leaves both
                 ' salesperson fields empty.
-                intRemark = InStr(1, (mstrResourceName), ",")
-                If intRemark >= 1 Then
-                    strSPLastName = Microsoft.VisualBasic.Left(mstrResourceName, intRemark - 1)
+                intCommaPos = InStr(1, (mstrResourceName), ",")
+                If intCommaPos >= 1 Then
+                    strSPLastName = Microsoft.VisualBasic.Left(mstrResourceName, intCommaPos - 1)
                     strSPLastName = strSPLastName.Replace("'", "''")
-                    strSPFirstName = Mid(mstrResourceName, intRemark + 1)
+                    strSPFirstName = Mid(mstrResourceName, intCommaPos + 1)
                     strSPFirstName = strSPFirstName.Replace("'", "''")
                 End If
                 If Len(Desc) > 0 Then
@@ -901,8 +901,8 @@ Public Class FormAutotaskApi
     strComment = ""
     strSPFirstName = ""
     strSPLastName = ""
-    intRemark = 0
-    strRange = ""
+    intCommaPos = 0
+    strItemDate = ""
     mstrHourlyBillingRate = ""
     mstrBillableHours = ""
     mstrItemName = ""
@@ -1118,7 +1118,7 @@ Public Class FormAutotaskApi
     Private Function Header(ByVal account As Account) As Boolean
         If stopImport Then Return False
         Dim objMyob As Myob = Myob.GetMyobInstance(gMyobType)
-        Dim intChk As Boolean = False
+        Dim blnCustomerFound As Boolean = False
         Dim Inc As Integer
         Dim intMsgRes As Integer = 0
         gstrTerritoryName = "" ' Divisions / Industries
@@ -1135,7 +1135,7 @@ Public Class FormAutotaskApi
         mstrCustName = account.AccountName
         For Inc = 0 To gintMax - 1
             If UCase(mstrCustName) = garrNames(Inc).ToUpper Then
-                intChk = True
+                blnCustomerFound = True
                 Exit For
             End If
         Next Inc
@@ -1161,7 +1161,7 @@ Public Class FormAutotaskApi
         Else
             gstrGSTcode = "S15"
         End If
-        If Not intChk Then
+        If Not blnCustomerFound Then
             If (System.IO.File.Exists(CustomerMappingList)) Then
                 Dim ds As DataSet = New DataSet("CustomerMap")
                 Dim rxtr As XmlTextReader = New XmlTextReader(CustomerMappingList)
@@ -1182,18 +1182,18 @@ Public Class FormAutotaskApi
                         gstrPostCode = customer.PostCode
                         gblnIndividual = customer.IsIndividual
                         gstrEmail = customer.Email
-                        intChk = True
+                        blnCustomerFound = True
                     End If
                 End If
             End If
 
         End If
-        If (Not intChk) Then
-            Dim importResult As String = "The customer " & mstrCustName & " does not exist in MYOB." & Environment.NewLine & _
+        If (Not blnCustomerFound) Then
+            Dim strPrompt As String = "The customer " & mstrCustName & " does not exist in MYOB." & Environment.NewLine & _
                                       "To create new customer press YES" & Environment.NewLine & _
                                       "To map with an existing customer press NO" & Environment.NewLine & _
                                       "To skip import press CANCEL"
-            intMsgRes = MsgBox(importResult, MsgBoxStyle.YesNoCancel, "garroTia")
+            intMsgRes = MsgBox(strPrompt, MsgBoxStyle.YesNoCancel, "garroTia")
             gstrCustomer = mstrCustName
             If (intMsgRes = MsgBoxResult.Cancel) Then
                 Return False
@@ -1244,7 +1244,7 @@ Public Class FormAutotaskApi
         If stopImport Then Return False
         If Not String.IsNullOrEmpty(mstrInvoiceNumber) Then
             If (objMyob.IsExistingInvoice(mstrInvoiceNumber) And Not invoiceNumCol.ContainsKey(mstrInvoiceNumber)) Then
-                Dim importResult As String = "Invoice Number " & mstrInvoiceNumber & " already exists in MYOB." & Environment.NewLine & _
+                Dim strPrompt As String = "Invoice Number " & mstrInvoiceNumber & " already exists in MYOB." & Environment.NewLine & _
                                           "To overwrite it, press YES" & Environment.NewLine & _
                                           "To create new invoice, press NO" & Environment.NewLine & _
                                           "To skip import press CANCEL"

@@ -195,7 +195,7 @@ Public Class FormITQuoter
         End Function
     End Class
 
-    Public Sub frmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Public Sub FormITQuoter_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
 
         btnTest.Visible = Debugger.IsAttached
@@ -226,7 +226,7 @@ Public Class FormITQuoter
     End Sub
 
     Private Function ITHeaderPurchase(ByVal drv As DataRowView, ByVal drvConfig As DataRowView, ByVal objMyob As Myob) As Boolean
-        Dim unitType As Integer = 0
+        Dim intAnswer As Integer = 0
         Dim blnInMYOB As Boolean = False
         Dim nextcust As Integer = 0
         gstrTerritoryName = ""
@@ -337,15 +337,15 @@ Public Class FormITQuoter
                   Environment.NewLine & "To map with an existing supplier press NO" & Environment.NewLine & "To skip import press CANCEL"
 
             If globals.IsServiceProcess = False Then
-                unitType = MsgBox(msg, MsgBoxStyle.YesNoCancel, "garroTia")
+                intAnswer = MsgBox(msg, MsgBoxStyle.YesNoCancel, "garroTia")
             Else
                 globals.WriteLog("The supplier " & mstrCustName & " does not exist in MYOB." & Environment.NewLine & "Adding new supplier")
-                unitType = 6
+                intAnswer = MsgBoxResult.Yes
             End If
             gstrCustomer = mstrCustName
-            If unitType = 2 Then
+            If intAnswer = MsgBoxResult.Cancel Then
                 Return False
-            ElseIf unitType = 6 Then
+            ElseIf intAnswer = MsgBoxResult.Yes Then
                 frmCust = New frmNewSupplier(objMyob, True)
                 gstrCustomer = mstrCustName
                 gblnImport = True
@@ -374,7 +374,7 @@ Public Class FormITQuoter
         Return True
     End Function
     Private Function ITHeader(ByVal drv As DataRowView, ByVal drvConfig As DataRowView, ByVal objMyob As Myob) As Boolean
-        Dim unitType As Integer = 0
+        Dim intAnswer As Integer = 0
         Dim blnInMYOB As Boolean = False
         Dim nextcust As Integer = 0
         gstrTerritoryName = ""
@@ -485,16 +485,16 @@ Public Class FormITQuoter
                   Environment.NewLine & "To map with an existing customer press NO" & Environment.NewLine & "To skip import press CANCEL"
 
             If globals.IsServiceProcess = False Then
-                unitType = MsgBox(msg, MsgBoxStyle.YesNoCancel, "garroTia")
+                intAnswer = MsgBox(msg, MsgBoxStyle.YesNoCancel, "garroTia")
             Else
                 globals.WriteLog("The customer " & mstrCustName & " does not exist in MYOB." & Environment.NewLine & "Adding new customer")
-                unitType = 6
+                intAnswer = MsgBoxResult.Yes
             End If
             gstrCustomer = mstrCustName
 
-            If unitType = 2 Then
+            If intAnswer = MsgBoxResult.Cancel Then
                 Return False
-            ElseIf unitType = 6 Then
+            ElseIf intAnswer = MsgBoxResult.Yes Then
                 frmCust = New frmNewCustomers(objMyob, True)
                 gstrCustomer = mstrCustName
                 gblnImport = True
@@ -526,7 +526,7 @@ Public Class FormITQuoter
         Return True
     End Function
 
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormITQuoter_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
 
         globals.CloseMyobConnection()
 
@@ -614,8 +614,8 @@ Public Class FormITQuoter
 
             tList.Rows(0).Item("ImportAsSale") = IIf(ImportType = "Sales", IIf(ImportAs = "Invoice", "Invoice", IIf(ImportAs = "Order", "Order", IIf(ImportAs = "Bill", "Bill", tList.Rows(0).Item("ImportAsSale")))), tList.Rows(0).Item("ImportAsSale"))
             tList.Rows(0).Item("ImportAsPurchase") = IIf(ImportType = "Purchases", IIf(ImportAs = "Invoice", "Invoice", IIf(ImportAs = "Order", "Order", IIf(ImportAs = "Bill", "Bill", tList.Rows(0).Item("ImportAsPurchase")))), tList.Rows(0).Item("ImportAsPurchase"))
-            tList.Rows(0).Item("ImportTypeLastSelected") = Convert.ToString(ImportType)
-            tList.Rows(0).Item("ImportAsLastSelected") = Convert.ToString(ImportAs)
+            tList.Rows(0).Item("ImportTypeLastSelected") = ImportType
+            tList.Rows(0).Item("ImportAsLastSelected") = ImportAs
             tList.AcceptChanges()
             globals.EncryptDataTable(tList, globals.Custom)
         End If
@@ -647,12 +647,12 @@ Public Class FormITQuoter
         Dim itemPO As String
         Dim itemCoLname As String
         Dim itemNotes As String
-        Dim itemDbTown As String
+        Dim strNumberSource As String
         Dim itemFreight As Decimal
         Dim itemTaxCode As String
         Dim itemSuppDate As String
 
-        Dim strItemID As String
+        Dim strDescription As String
         Dim itemDelStatus As String
         Dim decExTax As Decimal
         Dim decIncTax As Decimal
@@ -663,10 +663,10 @@ Public Class FormITQuoter
         Dim strItemCode As String
         Dim i As Integer
         Dim strContactName As String
-        Dim strSrv_InstalledProduct As String
+        Dim strSalespersonLastName As String
         Dim strContactFirstName As String
-        Dim strComments As String
-        Dim strBuyerLName As String
+        Dim strOrderId As String
+        Dim strSalespersonFirstName As String
         Dim strSupDocRef As String
         Dim strOrderRef As String
         Dim strCostODN As String
@@ -745,8 +745,8 @@ Public Class FormITQuoter
         Dim useMappingList As Boolean = False
         Dim isTableMapping As Boolean = False
 
-        Dim gstrGLAccount As String = String.Empty
-        Dim gstrItemIncomeAccount As String = String.Empty
+        Dim strDefaultExpenseAccount As String = String.Empty
+        Dim strDefaultIncomeAccount As String = String.Empty
 
         Try
 
@@ -768,8 +768,8 @@ Public Class FormITQuoter
                 If itDs.Tables.Count > 0 AndAlso itDs.Tables(0).Rows.Count > 0 Then
                     useMappingList = Convert.ToString(itDs.Tables(0).Rows(0).Item("MappingType")).Equals("glmapping", StringComparison.OrdinalIgnoreCase)
                     isTableMapping = Convert.ToString(itDs.Tables(0).Rows(0).Item("MappingType")).Equals("tablemapping", StringComparison.OrdinalIgnoreCase)
-                    gstrGLAccount = Convert.ToString(itDs.Tables(0).Rows(0).Item("DefaultExpenseAccount"))
-                    gstrItemIncomeAccount = Convert.ToString(itDs.Tables(0).Rows(0).Item("DefaultIncomeAccount"))
+                    strDefaultExpenseAccount = Convert.ToString(itDs.Tables(0).Rows(0).Item("DefaultExpenseAccount"))
+                    strDefaultIncomeAccount = Convert.ToString(itDs.Tables(0).Rows(0).Item("DefaultIncomeAccount"))
                 End If
 
                 CheckAndEncryptFile(IIf(importType = 0, globals.ITAllocationFileName, globals.ITAllocationPurchaseFileName).ToString)
@@ -797,21 +797,21 @@ Public Class FormITQuoter
                     SuppliersList = items
                 End If
 
-                Dim listCounter As List(Of Boolean) = New List(Of Boolean)
+                Dim rowSelected As List(Of Boolean) = New List(Of Boolean)
                 For nExp As Integer = 0 To GrdViewList.Rows.Count - 1
                     If IsNothing(GrdViewList.Rows(nExp).Cells(0).Value) Then
-                        listCounter.Add(False)
+                        rowSelected.Add(False)
                     Else
-                        listCounter.Add(CBool(GrdViewList.Rows(nExp).Cells(0).Value))
+                        rowSelected.Add(CBool(GrdViewList.Rows(nExp).Cells(0).Value))
                     End If
                 Next
 
                 For x As Integer = 0 To ITQuoteTbl.Rows.Count - 1
-                    strItemID = ""
+                    strDescription = ""
                     itemCoLname = ""
                     itemPO = ""
-                    strSrv_InstalledProduct = ""
-                    strBuyerLName = ""
+                    strSalespersonLastName = ""
+                    strSalespersonFirstName = ""
                     strContactName = ""
                     strContactFirstName = ""
                     strSupDocRef = ""
@@ -828,8 +828,8 @@ Public Class FormITQuoter
                     decCostFITotal = 0
                     itemFreight = 0
                     decTotalInc = 0
-                    strComments = ""
-                    If listCounter(x) Then
+                    strOrderId = ""
+                    If rowSelected(x) Then
                         HandleDoubleQuotes(ITQuoteTbl.DefaultView.Item(x))
                         ITQuoteTbl.AcceptChanges()
                         If importType = 0 Then
@@ -897,8 +897,8 @@ Public Class FormITQuoter
                             shippingDate = dateParam
                         End If
                         If importType = 0 Then
-                            strSrv_InstalledProduct = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.lastname).ToString()
-                            strBuyerLName = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.firstname).ToString()
+                            strSalespersonLastName = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.lastname).ToString()
+                            strSalespersonFirstName = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.firstname).ToString()
                         End If
                         itemCoLname = mstrCustName
                         strContactName = gstrContactLastName
@@ -914,12 +914,12 @@ Public Class FormITQuoter
 
 
                         If importType = 0 Then
-                            strComments = ITQuoteTbl.Rows(x).Item(objITQouterVersion.custorderid).ToString
-                            strOrderRef = "CO-" + strComments
+                            strOrderId = ITQuoteTbl.Rows(x).Item(objITQouterVersion.custorderid).ToString
+                            strOrderRef = "CO-" + strOrderId
                             strSupDocRef = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.customerporef).ToString()
                             itemNotes = ""
-                            itemDbTown = itDs.Tables(0).Rows(0).Item("invoiceType").ToString()
-                            Select Case itemDbTown
+                            strNumberSource = itDs.Tables(0).Rows(0).Item("invoiceType").ToString()
+                            Select Case strNumberSource
                                 Case "Quote ID"
 
                                     mstrInvoiceNumber = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.quoteid).ToString()
@@ -948,9 +948,9 @@ Public Class FormITQuoter
                             End If
 
                             strSupDocRef = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.suporderid).ToString.Replace("-", "")
-                            itemDbTown = itDs.Tables(0).Rows(0).Item("purchaseType").ToString()
+                            strNumberSource = itDs.Tables(0).Rows(0).Item("purchaseType").ToString()
 
-                            If itemDbTown = "Supplier Order ID" Then
+                            If strNumberSource = "Supplier Order ID" Then
                                 mstrInvoiceNumber = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.suporderid).ToString()
                                 strCostDescription = "Supplier Order ID: " & mstrInvoiceNumber
                             Else
@@ -958,7 +958,7 @@ Public Class FormITQuoter
                                 strCostDescription = "Supplier ID: " & ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.supplierid).ToString()
                             End If
 
-                            strComments = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.suporderid).ToString()
+                            strOrderId = ITQuoteTbl.DefaultView.Item(x).Item(objITQouterVersion.suporderid).ToString()
                         End If
 
                         For c = 0 To dt.Rows.Count - 1
@@ -980,8 +980,8 @@ Public Class FormITQuoter
                                     myobItem = New garroTia.BusinessObjects.Item With {
                                         .ItemCode = strItemCode,
                                         .ItemName = productName.Substring(0, maxLength),
-                                        .DefaultExpenseAccountCode = gstrGLAccount,
-                                        .DefaultIncomeAccountCode = gstrItemIncomeAccount,
+                                        .DefaultExpenseAccountCode = strDefaultExpenseAccount,
+                                        .DefaultIncomeAccountCode = strDefaultIncomeAccount,
                                         .ExpenseAccountCode = dt.Rows(c).Item(objITQouterVersion.glcode_costofsales).ToString,
                                         .IncomeAccountCode = dt.Rows(c).Item(objITQouterVersion.glcode_income).ToString}
                                     Dim addResult As String = objMyob.AddItem(myobItem)
@@ -1021,16 +1021,16 @@ Public Class FormITQuoter
                             HandleDoubleQuotes(dt.DefaultView.Item(c))
                             dt.AcceptChanges()
 
-                            strItemID = Strings.Left(dt.Rows(c).Item(objITQouterVersion.productname).ToString, 255)
+                            strDescription = Strings.Left(dt.Rows(c).Item(objITQouterVersion.productname).ToString, 255)
 
-                            strItemID = strItemID.Replace(vbTab, " ")
-                            strItemID = strItemID.Replace(vbCr, " ")
-                            strItemID = strItemID.Replace(Chr(34), " ")
-                            strItemID = strItemID.Replace("'", "")
-                            strItemID = Trim(strItemID)
+                            strDescription = strDescription.Replace(vbTab, " ")
+                            strDescription = strDescription.Replace(vbCr, " ")
+                            strDescription = strDescription.Replace(Chr(34), " ")
+                            strDescription = strDescription.Replace("'", "")
+                            strDescription = Trim(strDescription)
 
                             If globals.gMyobType = Global.garroTia.MyobType.MyobOdbc Then
-                                strItemID = "'" + strItemID + "'"
+                                strDescription = "'" + strDescription + "'"
                             End If
 
                             decQuantity = Math.Round(CDec(dt.Rows(c).Item(objITQouterVersion.qty)), 2)
@@ -1094,7 +1094,7 @@ Public Class FormITQuoter
 
                                         item.SaleDate = itemSuppDate
                                         item.CustomersNumber = strSupDocRef
-                                        item.Description = strItemID
+                                        item.Description = strDescription
 
                                         item.AccountNumber = strItemCode
 
@@ -1103,12 +1103,12 @@ Public Class FormITQuoter
                                         item.Memo = strCostDescription
                                         item.TaxCode = itemTaxCode
                                         item.FreightTaxCode = itemTaxCode
-                                        item.SalespersonLastName = strSrv_InstalledProduct
-                                        item.SalespersonFirstName = strBuyerLName
+                                        item.SalespersonLastName = strSalespersonLastName
+                                        item.SalespersonFirstName = strSalespersonFirstName
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.SaleStatus = IIf(cboImportAs.Text.ToString.ToUpper = "ORDER", "O", "I").ToString()
+                                        item.SaleStatus = IIf(cboImportAs.Text.ToUpper = "ORDER", "O", "I").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
 
                                         item.mstrSummaryNotesExt = Nothing
@@ -1141,7 +1141,7 @@ Public Class FormITQuoter
                                         item.ItemNumber = strItemCode
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
                                         item.Quantity = Convert.ToDouble(decQuantity)
-                                        item.Description = strItemID
+                                        item.Description = strDescription
 
                                         item.exTaxPrice = Convert.ToDouble(decExTax)
                                         item.IncTaxPrice = Convert.ToDouble(decIncTax)
@@ -1150,14 +1150,14 @@ Public Class FormITQuoter
                                         item.IncTaxTotal = Convert.ToDouble(decTotalInc)
                                         item.Comment = itemPO
                                         item.Memo = strCostDescription
-                                        item.SalespersonLastName = strSrv_InstalledProduct
-                                        item.SalespersonFirstName = strBuyerLName
+                                        item.SalespersonLastName = strSalespersonLastName
+                                        item.SalespersonFirstName = strSalespersonFirstName
                                         item.TaxCode = itemTaxCode
                                         item.NonGSTLCTAmount = 0
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.SaleStatus = IIf(cboImportAs.Text.ToString.ToUpper = "ORDER", "O", "I").ToString()
+                                        item.SaleStatus = IIf(cboImportAs.Text.ToUpper = "ORDER", "O", "I").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
 
                                         item.mstrSummaryNotesExt = Nothing
@@ -1192,7 +1192,7 @@ Public Class FormITQuoter
                                         item.CoLastName = itemCoLname
 
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
-                                        item.Description = strItemID
+                                        item.Description = strDescription
                                         item.AccountNumber = strItemCode
                                         item.ExTaxAmount = Convert.ToDouble(decTotalEx)
                                         item.IncTaxAmount = Convert.ToDouble(decTotalInc)
@@ -1200,12 +1200,12 @@ Public Class FormITQuoter
                                         item.Memo = strCostDescription
                                         item.TaxCode = itemTaxCode
                                         item.FreightTaxCode = itemTaxCode
-                                        item.SalespersonLastName = strSrv_InstalledProduct
-                                        item.SalespersonFirstName = strBuyerLName
+                                        item.SalespersonLastName = strSalespersonLastName
+                                        item.SalespersonFirstName = strSalespersonFirstName
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.SaleStatus = IIf(cboImportAs.Text.ToString.ToUpper = "ORDER", "O", "I").ToString()
+                                        item.SaleStatus = IIf(cboImportAs.Text.ToUpper = "ORDER", "O", "I").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
 
                                         item.mstrSummaryNotesExt = Nothing
@@ -1240,20 +1240,20 @@ Public Class FormITQuoter
                                         item.CustomersNumber = strSupDocRef
                                         item.AccountNumber = strItemCode
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
-                                        item.Description = strItemID
+                                        item.Description = strDescription
                                         item.ExTaxAmount = Convert.ToDouble(decTotalEx)
                                         item.IncTaxAmount = Convert.ToDouble(decTotalInc)
                                         item.Comment = itemPO
                                         item.Memo = strCostDescription
-                                        item.SalespersonLastName = strSrv_InstalledProduct
-                                        item.SalespersonFirstName = strBuyerLName
+                                        item.SalespersonLastName = strSalespersonLastName
+                                        item.SalespersonFirstName = strSalespersonFirstName
 
                                         item.TaxCode = itemTaxCode
                                         item.NonGSTLCTAmount = 0
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.SaleStatus = IIf(cboImportAs.Text.ToString.ToUpper = "ORDER", "O", "I").ToString()
+                                        item.SaleStatus = IIf(cboImportAs.Text.ToUpper = "ORDER", "O", "I").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
                                         item.mstrSummaryNotesExt = Nothing
 
                                         item.InvoiceNumber = mstrInvoiceNumber
@@ -1285,7 +1285,7 @@ Public Class FormITQuoter
 
                                         item.SaleDate = itemSuppDate
 
-                                        item.Note = strItemID
+                                        item.Note = strDescription
                                         item.CustomersNumber = strSupDocRef
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
 
@@ -1301,12 +1301,12 @@ Public Class FormITQuoter
 
                                         item.TaxCode = itemTaxCode
                                         item.FreightTaxCode = itemTaxCode
-                                        item.SalespersonLastName = strSrv_InstalledProduct
-                                        item.SalespersonFirstName = strBuyerLName
+                                        item.SalespersonLastName = strSalespersonLastName
+                                        item.SalespersonFirstName = strSalespersonFirstName
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.SaleStatus = IIf(cboImportAs.Text.ToString.ToUpper = "ORDER", "O", "I").ToString()
+                                        item.SaleStatus = IIf(cboImportAs.Text.ToUpper = "ORDER", "O", "I").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.SalesUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
                                         item.mstrSummaryNotesExt = Nothing
                                         item.InvoiceNumber = mstrInvoiceNumber
@@ -1339,7 +1339,7 @@ Public Class FormITQuoter
 
                                         item.PurchaseDate = itemSuppDate
                                         item.PurchaseNumber = strSupDocRef
-                                        item.Description = strItemID
+                                        item.Description = strDescription
 
                                         item.AccountNumber = strItemCode
 
@@ -1349,9 +1349,9 @@ Public Class FormITQuoter
                                         item.TaxCode = itemTaxCode
                                         item.FreightTaxCode = itemTaxCode
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToString.ToUpper = "BILL", "B", "O").ToString()
+                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToUpper = "BILL", "B", "O").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
                                         item.mstrSummaryNotesExt = Nothing
 
                                         item.SuppliersNumber = strCostODN
@@ -1382,7 +1382,7 @@ Public Class FormITQuoter
                                         item.ItemNumber = strItemCode
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
                                         item.Quantity = Convert.ToDouble(decQuantity)
-                                        item.Description = strItemID
+                                        item.Description = strDescription
 
                                         item.exTaxPrice = Convert.ToDouble(decExTax)
                                         item.IncTaxPrice = Convert.ToDouble(decIncTax)
@@ -1396,9 +1396,9 @@ Public Class FormITQuoter
                                         item.NonGSTImportAmount = 0
                                         item.GSTAmount = Convert.ToDouble(decTax)
 
-                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToString.ToUpper = "BILL", "B", "O").ToString()
+                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToUpper = "BILL", "B", "O").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
                                         item.mstrSummaryNotesExt = Nothing
                                         item.SuppliersNumber = strCostODN
@@ -1433,7 +1433,7 @@ Public Class FormITQuoter
                                         item.CoLastName = itemCoLname
 
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
-                                        item.Description = strItemID
+                                        item.Description = strDescription
                                         item.AccountNumber = strItemCode
                                         item.ExTaxAmount = Convert.ToDouble(decTotalEx)
                                         item.IncTaxAmount = Convert.ToDouble(decTotalInc)
@@ -1442,9 +1442,9 @@ Public Class FormITQuoter
                                         item.TaxCode = itemTaxCode
                                         item.FreightTaxCode = itemTaxCode
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToString.ToUpper = "BILL", "B", "O").ToString()
+                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToUpper = "BILL", "B", "O").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
 
                                         item.mstrSummaryNotesExt = Nothing
@@ -1479,7 +1479,7 @@ Public Class FormITQuoter
                                         item.PurchaseNumber = strSupDocRef
                                         item.AccountNumber = strItemCode
                                         item.DeliveryStatus = globals.GetDeliveryStatus(itemDelStatus)
-                                        item.Description = strItemID
+                                        item.Description = strDescription
                                         item.ExTaxAmount = Convert.ToDouble(decTotalEx)
                                         item.IncTaxAmount = Convert.ToDouble(decTotalInc)
                                         item.Comment = itemPO
@@ -1488,9 +1488,9 @@ Public Class FormITQuoter
                                         item.TaxCode = itemTaxCode
                                         item.NonGSTImportAmount = 0
                                         item.GSTAmount = Convert.ToDouble(decTax)
-                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToString.ToUpper = "BILL", "B", "O").ToString()
+                                        item.PurchaseStatus = IIf(Me.cboImportAs.Text.ToUpper = "BILL", "B", "O").ToString()
 
-                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strComments + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
+                                        item.ItQouterUpdateQuery = objITQouterVersion.PurchaseUpdateSPName + " @p_orderid='" + strOrderId + "', @p_processeddatetime='" + Now.ToString("MMM dd, yyyy") + "', @p_exportdesc ='" + strCostDescription + "', @p_exportchangedetails='Imported to MYOB', @p_userid='" + ITQuoteTbl.DefaultView.Item(x).Item("orderowneruserid").ToString() + "'"
 
 
                                         item.mstrSummaryNotesExt = Nothing
@@ -1755,7 +1755,7 @@ Cont:
     Private Sub cboImportAs_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboImportAs.SelectedIndexChanged
         cmdRefresh_Click(sender, e)
         If IsDropdownValueChanged Then
-            SaveSelectedOption(cboImportType.Text.ToString(), cboImportAs.Text.ToString())
+            SaveSelectedOption(cboImportType.Text, cboImportAs.Text)
         End If
     End Sub
 
@@ -1769,9 +1769,9 @@ Cont:
 
     Private Sub btnTest_Click(sender As Object, e As EventArgs) Handles btnTest.Click
         Dim objMyob As Myob = Myob.GetMyobInstance(globals.gMyobType)
-        Dim intItem As garroTia.BusinessObjects.Item = objMyob.GetItem("003")
-        If intItem IsNot Nothing Then
-            MessageBox.Show(intItem.ItemName)
+        Dim myobItem As garroTia.BusinessObjects.Item = objMyob.GetItem("003")
+        If myobItem IsNot Nothing Then
+            MessageBox.Show(myobItem.ItemName)
         End If
 
     End Sub
