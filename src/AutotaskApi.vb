@@ -62,7 +62,6 @@ Public Class AutotaskApi
         Dim items = GetItems(Of T)(fields, showMsg)
 
         If Not (items Is Nothing) And items.Count <> 0 Then
-            item = New T()
             item = items(0)
         End If
 
@@ -93,7 +92,7 @@ Public Class AutotaskApi
             If results.ReturnCode <> 1 Then
                 Dim msg As Object = "An error occured:" & Environment.NewLine
                 For Each err As net.autotask.webservices6.ATWSError In results.Errors
-                    msg = msg + Convert.ToString(err.Message) & Environment.NewLine
+                    msg = msg + err.Message & Environment.NewLine
                 Next
                 If showMsg Then
                     MessageBox.Show(msg)

@@ -128,7 +128,6 @@ Public Class FormAutotaskReport
         If SaveFileDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         If SaveFileDialog.FileName.Trim = "" Then Exit Sub
 
-        Dim ptpWhat As New Paragraph
         Dim newDoc As Document = New Document(PageSize.A0, 0, 0, 0, 0)
         ' FileMode.Create overwrites an existing file of the same name.
         Dim writer As PdfWriter = PdfWriter.GetInstance(newDoc, New FileStream(SaveFileDialog.FileName, FileMode.Create))
@@ -140,8 +139,7 @@ Public Class FormAutotaskReport
         Dim lFontHead As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, 1, BaseColor.BLACK)
         Dim lFontData As iTextSharp.text.Font = New iTextSharp.text.Font(iTextSharp.text.Font.TIMES_ROMAN, 8, 0, BaseColor.BLACK)
 
-        Dim P As iTextSharp.text.Phrase = New iTextSharp.text.Phrase
-        P = New iTextSharp.text.Phrase(New iTextSharp.text.Chunk("Report Name: " & grdReportList.Rows(grdReportList.CurrentRow.Index).Cells(1).Value.ToString, lFontTitle))
+        Dim P As New iTextSharp.text.Phrase(New iTextSharp.text.Chunk("Report Name: " & grdReportList.Rows(grdReportList.CurrentRow.Index).Cells(1).Value.ToString, lFontTitle))
         newDoc.Add(P)
 
         ' The table has one column per visible detail column. The cells added below must fill
@@ -150,8 +148,6 @@ Public Class FormAutotaskReport
         Dim Width As Single = PageSize.A0.Width * 2
         aTable.TotalWidth = Width
         aTable.LockedWidth = False
-        Dim wCol As Single = Convert.ToSingle(Width / (grdDetails.Columns.Count - 1))
-        Dim vCol As String = ""
         Dim aCol(0 To grdDetails.Columns.Count - 2) As Single
         Dim i As Integer
         Dim j As Integer
@@ -168,7 +164,7 @@ Public Class FormAutotaskReport
         Dim cell As PdfPCell = Nothing
 
         For j = 1 To grdDetails.Columns.Count - 1
-            cell = New PdfPCell(New Phrase(New Chunk(PutSpaces(grdDetails.Columns(j).Name.Trim.ToString), lFontHead)))
+            cell = New PdfPCell(New Phrase(New Chunk(PutSpaces(grdDetails.Columns(j).Name.Trim), lFontHead)))
             cell.HorizontalAlignment = Element.ALIGN_CENTER
             aTable.AddCell(cell)
         Next

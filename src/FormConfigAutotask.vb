@@ -56,7 +56,7 @@ Public Class FormConfigAutotask
             ' Rows.Count - 2 skips the last grid row, which is the blank new-row placeholder a
             ' DataGridView shows while users can add rows.
             For idx As Int32 = 0 To dgAllocation.Rows.Count - 2
-                Dim blnIsTrueorFalse As Boolean
+                Dim blnAnyDefaultRow As Boolean
                 Dim isWorkTypeNull As Boolean = (dgAllocation(0, idx).Value Is Nothing)
                 If isWorkTypeNull = False Then isWorkTypeNull = (dgAllocation(0, idx).Value.ToString.Length <= 0)
                 Dim blnIsRoleNameNull As Boolean = (dgAllocation(1, idx).Value Is Nothing)
@@ -72,12 +72,12 @@ Public Class FormConfigAutotask
                 ' is marked default; otherwise it goes to validateLayout and fails there.
                 For Each row As DataGridViewRow In dgAllocation.Rows
                     If CBool(row.Cells(6).Value) Then
-                        blnIsTrueorFalse = True
+                        blnAnyDefaultRow = True
                         Exit For
                     End If
                 Next
                 If isWorkTypeNull And blnIsRoleNameNull And blnIsMyobCodeNull _
-                        And blnIsLayoutNull And blnIsDeliveryStatusNull And Not blnIsTrueorFalse Then
+                        And blnIsLayoutNull And blnIsDeliveryStatusNull And Not blnAnyDefaultRow Then
                     Continue For
                 End If
                 If validateLayout(idx) Then
@@ -211,17 +211,17 @@ Public Class FormConfigAutotask
             MsgBox("Please provide a Work Type!", MsgBoxStyle.Exclamation)
             Return False
         End If
-        Dim blnIsDeliveryStatusNull As Boolean = (dgAllocation(2, index).Value Is Nothing)
-        If Not blnIsDeliveryStatusNull Then blnIsDeliveryStatusNull = (dgAllocation(2, index).Value.ToString.Length <= 0)
-        If blnIsDeliveryStatusNull Then
+        Dim blnIsLayoutNull As Boolean = (dgAllocation(2, index).Value Is Nothing)
+        If Not blnIsLayoutNull Then blnIsLayoutNull = (dgAllocation(2, index).Value.ToString.Length <= 0)
+        If blnIsLayoutNull Then
             dgAllocation.CurrentCell = dgAllocation(2, index)
             If LogConfiguration Then WriteLog("Please provide a Layout Type!")
             MsgBox("Please provide a Layout Type!", MsgBoxStyle.Exclamation)
             Return False
         End If
-        Dim blnIsLayoutNull As Boolean = (dgAllocation(3, index).Value Is Nothing)
-        If Not blnIsLayoutNull Then blnIsLayoutNull = (dgAllocation(3, index).Value.ToString.Length <= 0)
-        If blnIsLayoutNull Then
+        Dim blnIsDeliveryStatusNull As Boolean = (dgAllocation(3, index).Value Is Nothing)
+        If Not blnIsDeliveryStatusNull Then blnIsDeliveryStatusNull = (dgAllocation(3, index).Value.ToString.Length <= 0)
+        If blnIsDeliveryStatusNull Then
             dgAllocation.CurrentCell = dgAllocation(3, index)
             If LogConfiguration Then WriteLog("Please provide a Delivery Status!")
             MsgBox("Please provide a Delivery Status!", MsgBoxStyle.Exclamation)
@@ -235,14 +235,14 @@ Public Class FormConfigAutotask
             MsgBox("Please provide a MYOB Code!", MsgBoxStyle.Exclamation)
             Return False
         End If
-        Dim blnIsTrueOrFalse As Boolean
+        Dim blnAnyDefaultRow As Boolean
         For Each row As DataGridViewRow In dgAllocation.Rows
             If CBool(row.Cells(6).Value) Then
-                blnIsTrueOrFalse = True
+                blnAnyDefaultRow = True
                 Exit For
             End If
         Next
-        If Not blnIsTrueOrFalse Then
+        If Not blnAnyDefaultRow Then
             dgAllocation.CurrentCell = dgAllocation(6, index)
             If LogConfiguration Then WriteLog("Please select a default mapping!")
             MsgBox("Please select a default mapping!", MsgBoxStyle.Exclamation)
@@ -391,8 +391,8 @@ Public Class FormConfigAutotask
 
     Private Sub dgAllocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgAllocation.Click
 
-        Dim strWorkTyp As String
-        Dim strRoleName As String
+        Dim strLayout As String
+        Dim strMyobCode As String
         Dim c As Integer
         Dim r As Integer
 
@@ -402,11 +402,11 @@ Public Class FormConfigAutotask
         c = dgAllocation.CurrentCellAddress.X
         r = dgAllocation.CurrentCellAddress.Y
         If r >= 0 Then
-            strWorkTyp = Convert.ToString(dgAllocation.Rows(r).Cells(2).Value)
-            strRoleName = Convert.ToString(dgAllocation.Rows(r).Cells(4).Value)
+            strLayout = Convert.ToString(dgAllocation.Rows(r).Cells(2).Value)
+            strMyobCode = Convert.ToString(dgAllocation.Rows(r).Cells(4).Value)
             ' The layout in column 2 and the current MYOB code in column 4 are passed to the
             ' picker.
-            If c = 4 Then dgAllocation.Rows(r).Cells(c).Value = ShowMyobCodes(TransactionType.Sales, strWorkTyp, strRoleName)
+            If c = 4 Then dgAllocation.Rows(r).Cells(c).Value = ShowMyobCodes(TransactionType.Sales, strLayout, strMyobCode)
             If c = 6 Then
                 Dim isDefault As Boolean = CBool(dgAllocation(c, r).Value)
                 Dim row As DataGridViewRow

@@ -94,9 +94,9 @@ Public Class FormConfigITQuoter
             Dim vIncomeCodes As DataTable
 
             Dim vMyob As Myob = Myob.GetMyobInstance(garroTia.globals.gMyobType)
-            vServiceCodes = vMyob.GetMyobCodes("2", "service")
+            vServiceCodes = vMyob.GetMyobCodes(CInt(TransactionType.Purchase).ToString, "service")
 
-            vIncomeCodes = vMyob.GetMyobCodes("1", "service")
+            vIncomeCodes = vMyob.GetMyobCodes(CInt(TransactionType.Sales).ToString, "service")
 
             'Cost of Sales
             For Each vRow As DataRow In vServiceCodes.Rows
@@ -222,7 +222,7 @@ Public Class FormConfigITQuoter
                 cboComments.Text = vItconfig.Tables(0).Rows(0)("Comments").ToString()
 
                 ' Anything other than "true" in any letter case loads as unticked.
-                ChkCustomerPO.Checked = Convert.ToBoolean(IIf(vItconfig.Tables(0).Rows(0)("CustomerRefToPO").ToString().ToUpper = "TRUE", True, False))
+                ChkCustomerPO.Checked = vItconfig.Tables(0).Rows(0)("CustomerRefToPO").ToString().ToUpper = "TRUE"
 
                 If (vItconfig.Tables(0).Columns.Contains("SyncLastDateTime")) Then
                     ' On a parse failure TryParse sets prvLastSyncDateTime to the default Date,
@@ -670,10 +670,10 @@ Public Class FormConfigITQuoter
                 If cellIndex = 5 Then
                     Dim isExcluded As Boolean
                     boolean.TryParse(Convert.ToString(dgITAllocation.Rows(rowIndex).Cells(6).Value), isExcluded)
-                    Dim isDefcell As DataGridViewCheckBoxCell = dgITAllocation.Rows(rowIndex).Cells(6)
+                    Dim excludedCell As DataGridViewCheckBoxCell = dgITAllocation.Rows(rowIndex).Cells(6)
 
                     If isExcluded Then
-                        isDefcell.Value = isDefcell.FalseValue
+                        excludedCell.Value = excludedCell.FalseValue
                     End If
 
                 End If
@@ -752,7 +752,7 @@ Public Class FormConfigITQuoter
             End If
 
             ' Table mapping needs at least one row in each grid, and every row needs a mapping
-            ' code and a quoter code. The first gap switches to its tab, selects the cell and
+            ' code and a quoter code. The first missing value switches to its tab, selects the cell and
             ' stops the save.
             If Me.rbtnTableMapping.Checked Then
                 ' Check for Valid Lines
@@ -1058,10 +1058,10 @@ Public Class FormConfigITQuoter
                 If cellIndex = 5 Then
                     Dim isExcluded As Boolean
                     boolean.TryParse(Convert.ToString(dgITAllocationPurchase.Rows(rowIndex).Cells(6).Value), isExcluded)
-                    Dim isDefcell As DataGridViewCheckBoxCell = dgITAllocationPurchase.Rows(rowIndex).Cells(6)
+                    Dim excludedCell As DataGridViewCheckBoxCell = dgITAllocationPurchase.Rows(rowIndex).Cells(6)
 
                     If isExcluded Then
-                        isDefcell.Value = isDefcell.FalseValue
+                        excludedCell.Value = excludedCell.FalseValue
                     End If
 
                 End If

@@ -50,7 +50,7 @@ Public Class FormConfigMyob
 
         Select Case cboMyobType.SelectedIndex
 
-            Case 0
+            Case MyobType.MyobOdbc
                 'MYOB ODBC version
                 gOdbc.Visible = True
                 gAPI.Visible = False
@@ -58,7 +58,7 @@ Public Class FormConfigMyob
                 ' types.
                 Exit Sub
 
-            Case 1
+            Case MyobType.MyobApiLive
                 'MYOB 2012+ Live
                 gAPI.Visible = True
                 gOdbc.Visible = False
@@ -66,7 +66,7 @@ Public Class FormConfigMyob
                 txtMyobLivePassword.Enabled = True
                 txtMyobLiveUserId.Enabled = True
 
-            Case 2
+            Case MyobType.MyobApiLocal
                 'MYOB 2012+ Desktop
                 gAPI.Visible = True
                 gOdbc.Visible = False
@@ -92,27 +92,27 @@ Public Class FormConfigMyob
         Handles cboCountry.SelectedIndexChanged
 
         cboODBCVersion.DataSource = Nothing
-        Dim CZ As New Dictionary(Of String, String)
+        Dim odbcVersions As New Dictionary(Of String, String)
         ' Index 0 is AUS because LoadCountries adds AUS first. Any other index, including -1,
         ' builds the NZ list.
         If cboCountry.SelectedIndex = 0 Then
             'AU version
             gstrCountryDB = "AUS"
-            CZ.Add("MYOAU0901", "V9")
-            CZ.Add("MYOAU1001", "V10")
-            CZ.Add("MYOAU2011", "V2011")
+            odbcVersions.Add("MYOAU0901", "V9")
+            odbcVersions.Add("MYOAU1001", "V10")
+            odbcVersions.Add("MYOAU2011", "V2011")
         Else
             'NZ version
             gstrCountryDB = "NZ"
-            CZ.Add("MYONZ0801", "V8")
-            CZ.Add("MYONZ0901", "V9")
+            odbcVersions.Add("MYONZ0801", "V8")
+            odbcVersions.Add("MYONZ0901", "V9")
         End If
 
         ' The key (for example "MYOAU0901") is the value saved as MYOBODBCVersion and matched on
         ' load. The short label is only for display.
         cboODBCVersion.ValueMember = "Key"
         cboODBCVersion.DisplayMember = "Value"
-        cboODBCVersion.DataSource = New BindingSource(CZ, Nothing)
+        cboODBCVersion.DataSource = New BindingSource(odbcVersions, Nothing)
         ' No version is preselected, so ValidateOdbcSettings makes the user choose one.
         cboODBCVersion.SelectedIndex = -1
         connectionChanged = True
@@ -373,14 +373,14 @@ Public Class FormConfigMyob
         ' Live credentials are required only for type 1. The Desktop type clears and disables
         ' them.
         If String.IsNullOrWhiteSpace(txtMyobLiveUserId.Text) And
-           cboMyobType.SelectedIndex = 1 Then
+           cboMyobType.SelectedIndex = MyobType.MyobApiLive Then
             MsgBox("Please specify MYOB Live User Id")
             txtMyobLiveUserId.Focus()
             Return False
         End If
 
         If String.IsNullOrWhiteSpace(txtMyobLivePassword.Text) And
-           cboMyobType.SelectedIndex = 1 Then
+           cboMyobType.SelectedIndex = MyobType.MyobApiLive Then
             MsgBox("Please specify MYOB Live password")
             txtMyobLivePassword.Focus()
             Return False
@@ -424,14 +424,14 @@ Public Class FormConfigMyob
     Public Sub LoadCountries()
         Try
             cboCountry.Items.Clear()
-            Dim CZ As New Dictionary(Of String, String)
-            CZ.Add("AUS",
+            Dim countries As New Dictionary(Of String, String)
+            countries.Add("AUS",
                    "Australia")
-            CZ.Add("NZ",
+            countries.Add("NZ",
                    "New Zealand")
             cboCountry.ValueMember = "Key"
             cboCountry.DisplayMember = "Value"
-            cboCountry.DataSource = New BindingSource(CZ,
+            cboCountry.DataSource = New BindingSource(countries,
                                                       Nothing)
             cboCountry.SelectedIndex = -1
         Catch ex As Exception
@@ -460,13 +460,13 @@ Public Class FormConfigMyob
 
             Select Case cboMyobType.SelectedIndex
 
-                Case 2
+                Case MyobType.MyobApiLocal
                     'Myob Locally installed company file
                     datasource = MyobApi.GetCompanyFilesLocal(url)
                     cboCompanyFile.ValueMember = "Id"
                     cboCompanyFile.DisplayMember = "Name"
                     cboCompanyFile.DataSource = datasource
-                Case 1
+                Case MyobType.MyobApiLive
                     'Myob Cloud - Live company file
                     If String.IsNullOrWhiteSpace(
                             strUsername) And

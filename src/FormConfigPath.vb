@@ -3,11 +3,11 @@ Imports System.IO
 Public Class FormConfigPath
 
     Private Sub btnBrowse_Click(sender As System.Object, e As System.EventArgs) Handles btnBrowse.Click
-        Dim mySelectedFile As New FolderBrowserDialog
-        Dim result As DialogResult = mySelectedFile.ShowDialog()
+        Dim folderDialog As New FolderBrowserDialog
+        Dim result As DialogResult = folderDialog.ShowDialog()
 
         If result = DialogResult.OK Then
-            txtFolder.Text = mySelectedFile.SelectedPath
+            txtFolder.Text = folderDialog.SelectedPath
         End If
     End Sub
 

@@ -92,7 +92,7 @@ Public Class frmNewCustomers
                                                           strCountry, strPhone, gstrGSTcode, strEmail)
                 ' Any response other than exactly "success" leaves the form open with custValid
                 ' unchanged.
-                reply = IIf(response = "success", True, False)
+                reply = (response = "success")
             Else
                 reply = True
             End If
@@ -110,7 +110,7 @@ Public Class frmNewCustomers
             Close()
 
             Dim ds As DataSet
-            Dim xmlSchema As Xml.XmlTextReader
+            Dim xmlReader As Xml.XmlTextReader
             Dim dr1 As DataRow
             Dim dr As DataRow
             Dim tblSub As DataTable
@@ -118,11 +118,11 @@ Public Class frmNewCustomers
             If IO.File.Exists(CustomerMappingList) Then
 
                 ds = New DataSet("CustomerMap")
-                xmlSchema = New Xml.XmlTextReader(CustomerMappingList)
+                xmlReader = New Xml.XmlTextReader(CustomerMappingList)
                 ' A mapping file that contains a DTD makes ReadXml throw instead of loading.
-                xmlSchema.DtdProcessing = Xml.DtdProcessing.Prohibit
-                ds.ReadXml(xmlSchema)
-                xmlSchema.Close()
+                xmlReader.DtdProcessing = Xml.DtdProcessing.Prohibit
+                ds.ReadXml(xmlReader)
+                xmlReader.Close()
 
                 dr1 = ds.Tables(0).NewRow
                 ' gstrCustomer still holds the source-side name here; it is overwritten with

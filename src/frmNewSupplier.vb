@@ -104,7 +104,7 @@ Public Class frmNewSupplier
                 Dim status As String = _objMyob.AddSupplier(strCustomer, blnIndividual, address1, address2, city, state, postCode, country, phone, gstrGSTcode, email)
                 ' Only the exact status "success" counts; anything else leaves the dialog open and
                 ' custValid unchanged.
-                blnCustSuccess = IIf(status = "success", True, False)
+                blnCustSuccess = (status = "success")
             Else
                 blnCustSuccess = True
             End If
