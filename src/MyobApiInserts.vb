@@ -726,7 +726,7 @@ Partial Public Class MyobApi
             Dim card As New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Customer()
             Dim taxCode As TaxCodeLink = FillCard(card, companyName, isIndividual, addressLine1, addressLine2, city, state, postalCode, country, phone1, gstCode, eMail)
             If taxCode Is Nothing Then Return companyName & " - your provided tax code is not valid"
-            card.SellingDetails = New CardTaxDetails With {.TaxCode = taxCode, .FreightTaxCode = taxCode}
+            card.SellingDetails = New CustomerSellingDetails With {.TaxCode = taxCode, .FreightTaxCode = taxCode}
 
             Dim customerService As New CustomerService(myConfiguration, Nothing, myOAuthKeyService)
             Dim newUri As String = customerService.Insert(_companyfile, card, myCredentials, ErrorLevel.WarningsAsErrors)
@@ -745,7 +745,7 @@ Partial Public Class MyobApi
             Dim card As New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier()
             Dim taxCode As TaxCodeLink = FillCard(card, companyName, isIndividual, addressLine1, addressLine2, city, state, postalCode, country, phone1, gstCode, eMail)
             If taxCode Is Nothing Then Return companyName & " - your provided tax code is not valid"
-            card.BuyingDetails = New CardTaxDetails With {.TaxCode = taxCode, .FreightTaxCode = taxCode}
+            card.BuyingDetails = New SupplierBuyingDetails With {.TaxCode = taxCode, .FreightTaxCode = taxCode}
 
             Dim supplierService As New SupplierService(myConfiguration, Nothing, myOAuthKeyService)
             Dim newUri As String = supplierService.Insert(_companyfile, card, myCredentials, ErrorLevel.WarningsAsErrors)
@@ -760,7 +760,7 @@ Partial Public Class MyobApi
     ''' Fills the name and the one address of a new card, and returns the link of its tax code, or
     ''' Nothing when the file has no such code.
     ''' </summary>
-    Private Function FillCard(card As Card, companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As TaxCodeLink
+    Private Function FillCard(card As Contact, companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As TaxCodeLink
         card.IsIndividual = isIndividual
         If isIndividual Then
             Dim space As Integer = companyName.Trim().IndexOf(" ")

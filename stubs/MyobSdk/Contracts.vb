@@ -100,7 +100,7 @@ Namespace MYOB.AccountRight.SDK.Contracts.Version2.Contact
         Inherits CardLink
     End Class
 
-    Public Class Card
+    Public Class Contact
         Inherits BaseEntity
         Public Property DisplayID As String
         Public Property IsIndividual As Boolean
@@ -110,19 +110,24 @@ Namespace MYOB.AccountRight.SDK.Contracts.Version2.Contact
         Public Property Addresses As IEnumerable(Of Address)
     End Class
 
-    Public Class CardTaxDetails
+    Public Class CustomerSellingDetails
+        Public Property TaxCode As GeneralLedger.TaxCodeLink
+        Public Property FreightTaxCode As GeneralLedger.TaxCodeLink
+    End Class
+
+    Public Class SupplierBuyingDetails
         Public Property TaxCode As GeneralLedger.TaxCodeLink
         Public Property FreightTaxCode As GeneralLedger.TaxCodeLink
     End Class
 
     Public Class Customer
-        Inherits Card
-        Public Property SellingDetails As CardTaxDetails
+        Inherits Contact
+        Public Property SellingDetails As CustomerSellingDetails
     End Class
 
     Public Class Supplier
-        Inherits Card
-        Public Property BuyingDetails As CardTaxDetails
+        Inherits Contact
+        Public Property BuyingDetails As SupplierBuyingDetails
     End Class
 End Namespace
 
