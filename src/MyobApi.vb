@@ -235,12 +235,12 @@ Partial Public Class MyobApi
         myConfiguration = New ApiConfiguration(_apiUrl)
 
         Dim filter = "$filter=Id eq guid'" + _companyId + "'"
-        Dim tmpCd As Object = New CompanyFileService(myConfiguration, Nothing, Nothing).GetRange(filter)
+        Dim companyFiles As Object = New CompanyFileService(myConfiguration, Nothing, Nothing).GetRange(filter)
 
         ' If no file has this id, _companyfile stays Nothing, and the constructor skips reading
         ' the company details.
-        If (tmpCd.length > 0) Then
-            _companyfile = tmpCd(0)
+        If (companyFiles.length > 0) Then
+            _companyfile = companyFiles(0)
         End If
     End Sub
     Private Sub SetCompanyFileCloud()
@@ -257,10 +257,10 @@ Partial Public Class MyobApi
         myCredentials = New CompanyFileCredentials(_fileUserid, _filePwd)
 
         Dim filter = "$filter=Id eq guid'" + _companyId + "'"
-        Dim tmpCd As Object = New CompanyFileService(myConfiguration, Nothing, myOAuthKeyService).GetRange(filter)
+        Dim companyFiles As Object = New CompanyFileService(myConfiguration, Nothing, myOAuthKeyService).GetRange(filter)
 
-        If (tmpCd.length > 0) Then
-            _companyfile = tmpCd(0)
+        If (companyFiles.length > 0) Then
+            _companyfile = companyFiles(0)
         End If
     End Sub
 
@@ -275,7 +275,7 @@ Partial Public Class MyobApi
     ''' </summary>
     Public Shared Function GetCompanyFilesCloud(ByVal apiUrl As String, ByVal myobLiveUserId As String, ByVal myobLivePwd As String) As CompanyFile()
         Dim companyFiles As CompanyFile() = Nothing
-        Dim SampleCompanyFileSvce_Cloud As CompanyFileService = Nothing
+        Dim cloudFileService As CompanyFileService = Nothing
 
         Dim myConfiguration As IApiConfiguration = New ApiConfiguration(DeveloperKey, DeveloperSecret, "http://desktop", "https://api.myob.com/accountright", True)
         Dim myOAuthKeyService As New OAuthKeyService()
@@ -286,11 +286,11 @@ Partial Public Class MyobApi
             myOAuthKeyService.OAuthResponse = oAuthService.GetTokens(OAuthLogin.GetAuthorizationCode(myConfiguration, myobLiveUserId, myobLivePwd))
         End If
         Try
-            SampleCompanyFileSvce_Cloud = New CompanyFileService(myConfiguration, Nothing, myOAuthKeyService)
-            companyFiles = SampleCompanyFileSvce_Cloud.GetRange()
+            cloudFileService = New CompanyFileService(myConfiguration, Nothing, myOAuthKeyService)
+            companyFiles = cloudFileService.GetRange()
         Catch ex As Exception
             bIsErrgotCompanies = True
-            SampleCompanyFileSvce_Cloud.GetRange(AddressOf gotCompanies, AddressOf OnError)
+            cloudFileService.GetRange(AddressOf gotCompanies, AddressOf OnError)
         End Try
 
         Return companyFiles
@@ -300,7 +300,7 @@ Partial Public Class MyobApi
     ''' A customer exists when GetCustomer finds one by company name or by "First Last".
     ''' </summary>
     Public Overrides Function IsExistingCustomer(customerName As String) As Boolean
-        Return IIf(GetCustomer(customerName) Is Nothing, False, True)
+        Return GetCustomer(customerName) IsNot Nothing
     End Function
 
     Public Overrides Function IsExistingInvoice(invoiceNumber As String) As Boolean
@@ -592,9 +592,9 @@ Partial Public Class MyobApi
                 End If
 
                 Dim _taxCodelink = New TaxCodeLink()
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
+                Dim _taxCode As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
 
-                If IsNothing(_taxCodeUID) Then
+                If IsNothing(_taxCode) Then
                     Dim msg As String = "your provided tax code is not valid"
                     If Not isServiceProcess Then
                         MessageBox.Show(msg)
@@ -605,9 +605,9 @@ Partial Public Class MyobApi
                     Return False
                 End If
 
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
+                _taxCodelink.UID = _taxCode.UID
+                _taxCodelink.Code = _taxCode.Code
+                _taxCodelink.URI = _taxCode.URI
                 newInvoiceLine.TaxCode = _taxCodelink
 
 
@@ -734,8 +734,8 @@ Partial Public Class MyobApi
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
+                Dim _taxCode As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
+                If IsNothing(_taxCode) Then
                     Dim msg As String = "your provided tax code is not valid"
                     If Not isServiceProcess Then
                         MessageBox.Show(msg)
@@ -745,9 +745,9 @@ Partial Public Class MyobApi
 
                     Return False
                 End If
-                _taxCodeLink.UID = _taxCodeUID.UID
-                _taxCodeLink.Code = _taxCodeUID.Code
-                _taxCodeLink.URI = _taxCodeUID.URI
+                _taxCodeLink.UID = _taxCode.UID
+                _taxCodeLink.Code = _taxCode.Code
+                _taxCodeLink.URI = _taxCode.URI
                 newInvoiceLine.TaxCode = _taxCodeLink
                 ' This is set on every pass of the loop, so the freight tax code ends up as the
                 ' last line's tax code. For example, rows with GST then FRE leave freight on FRE.
@@ -856,8 +856,8 @@ Partial Public Class MyobApi
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
+                Dim _taxCode As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
+                If IsNothing(_taxCode) Then
                     Dim msg As String = "your provided tax code is not valid"
                     If Not isServiceProcess Then
                         MessageBox.Show(msg)
@@ -867,9 +867,9 @@ Partial Public Class MyobApi
 
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
+                _taxCodelink.UID = _taxCode.UID
+                _taxCodelink.Code = _taxCode.Code
+                _taxCodelink.URI = _taxCode.URI
                 newInvoiceLine.TaxCode = _taxCodelink
                 invoice.FreightTaxCode = _taxCodelink
                 newInvoiceLines.Add(newInvoiceLine)
@@ -920,7 +920,7 @@ Partial Public Class MyobApi
             Dim myCustomer As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Customer = GetApiCustomer(_invoice.CoLastName)
             ' Orders take a CustomerLink, and Name is set through its CardLink base type.
             Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CustomerLink With {.UID = myCustomer.UID, .URI = myCustomer.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            _customer.Name = _invoice.CoLastName
             invoice.Customer = _customer
 
             If Not String.IsNullOrEmpty(_invoice.PurchaseNumber) Then
@@ -968,8 +968,8 @@ Partial Public Class MyobApi
                 If stopImport = True Then
                     Return False
                 End If
-                Dim _taxCodeUID As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
-                If IsNothing(_taxCodeUID) Then
+                Dim _taxCode As TaxCode = GetTaxCodeAsPerCompanyFile(invoiceItem.TaxCode)
+                If IsNothing(_taxCode) Then
                     Dim msg As String = "your provided tax code is not valid"
                     If Not isServiceProcess Then
                         MessageBox.Show(msg)
@@ -979,9 +979,9 @@ Partial Public Class MyobApi
 
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
+                _taxCodelink.UID = _taxCode.UID
+                _taxCodelink.Code = _taxCode.Code
+                _taxCodelink.URI = _taxCode.URI
                 newInvoiceLine.TaxCode = _taxCodelink
 
                 newInvoiceLines.Add(newInvoiceLine)
@@ -1155,8 +1155,8 @@ Partial Public Class MyobApi
         Try
 
 
-            Dim accountService As New ActivityService(myConfiguration, Nothing, myOAuthKeyService)
-            Dim ar As PagedCollection(Of Activity) = accountService.GetRange(_companyfile, filter, myCredentials)
+            Dim activityService As New ActivityService(myConfiguration, Nothing, myOAuthKeyService)
+            Dim ar As PagedCollection(Of Activity) = activityService.GetRange(_companyfile, filter, myCredentials)
 
             For Each a As Activity In ar.Items
                 objAct.Add(a)
@@ -1180,10 +1180,10 @@ Partial Public Class MyobApi
 
 
             If transactionType = 2 Then
-                filter = String.Format("$IsBought=true $orderby=Name")
+                filter = "$IsBought=true $orderby=Name"
             Else
 
-                filter = String.Format("$IsSold=True &$orderby=Name")
+                filter = "$IsSold=True &$orderby=Name"
             End If
 
             Dim itemService As New ItemService(myConfiguration, Nothing, myOAuthKeyService)
@@ -1304,18 +1304,18 @@ Partial Public Class MyobApi
 
         Return accountsDT
     End Function
-    Private Function GetDataTableActivity(ByVal accounts As List(Of Activity)) As DataTable
-        Dim accountsDT As DataTable = New DataTable()
+    Private Function GetDataTableActivity(ByVal activities As List(Of Activity)) As DataTable
+        Dim activitiesDT As DataTable = New DataTable()
 
         Try
 
-            accountsDT.Columns.Add("Activity ID")
-            accountsDT.Columns.Add("Activity Name")
-            For Each a As Activity In accounts
-                Dim dRow As DataRow = accountsDT.NewRow()
+            activitiesDT.Columns.Add("Activity ID")
+            activitiesDT.Columns.Add("Activity Name")
+            For Each a As Activity In activities
+                Dim dRow As DataRow = activitiesDT.NewRow()
                 dRow("Activity ID") = a.DisplayID
                 dRow("Activity Name") = a.Name
-                accountsDT.Rows.Add(dRow)
+                activitiesDT.Rows.Add(dRow)
             Next
 
         Catch ex As Exception
@@ -1324,7 +1324,7 @@ Partial Public Class MyobApi
             WriteLog(msg)
         End Try
 
-        Return accountsDT
+        Return activitiesDT
     End Function
     Private Function GetDataTableItems(ByVal items As List(Of Item)) As DataTable
         Dim itemsDT As DataTable = New DataTable()
@@ -1495,7 +1495,7 @@ Partial Public Class MyobApi
     End Function
 
     Public Overrides Function IsExistingSupplier(supplierName As String) As Boolean
-        Return IIf(GetSupplier(supplierName) Is Nothing, False, True)
+        Return GetSupplier(supplierName) IsNot Nothing
     End Function
 
     Private Function GetApiSupplier(ByVal customerName As String) As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier
@@ -1535,10 +1535,10 @@ Partial Public Class MyobApi
 
 
             Dim mySupplier As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier = GetApiSupplier(_invoice.CoLastName)
-            Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            Dim _supplier = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
+            _supplier.Name = _invoice.CoLastName
 
-            invoice.Supplier = _customer
+            invoice.Supplier = _supplier
             invoice.Date = _invoice.PurchaseDate
             ' companyInfo must already be loaded, either by the constructor or by CanConnect,
             ' since its name and address form the ship-to text, separated by CR LF.
@@ -1587,9 +1587,9 @@ Partial Public Class MyobApi
                 Dim _taxCodelink = New TaxCodeLink()
                 ' Unlike the sales inserters, bills look up the row's tax code exactly as given.
                 ' There is no upper-casing and no GST/S15 fallback.
-                Dim _taxCodeUID As TaxCode = GetApiLoadTaxCodes(invoiceItem.TaxCode)
+                Dim _taxCode As TaxCode = GetApiLoadTaxCodes(invoiceItem.TaxCode)
 
-                If IsNothing(_taxCodeUID) Then
+                If IsNothing(_taxCode) Then
                     Dim msg As String = "your provided tax code is not valid"
                     If Not isServiceProcess Then
                         MessageBox.Show(msg)
@@ -1599,9 +1599,9 @@ Partial Public Class MyobApi
 
                     Return False
                 End If
-                _taxCodelink.UID = _taxCodeUID.UID
-                _taxCodelink.Code = _taxCodeUID.Code
-                _taxCodelink.URI = _taxCodeUID.URI
+                _taxCodelink.UID = _taxCode.UID
+                _taxCodelink.Code = _taxCode.Code
+                _taxCodelink.URI = _taxCode.URI
                 newInvoiceLine.TaxCode = _taxCodelink
 
                 newInvoiceLines.Add(newInvoiceLine)

@@ -227,7 +227,7 @@ Partial Public Class MyobApi
 
             Dim myCustomer As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Customer = GetApiCustomer(_invoice.CoLastName)
             Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CustomerLink With {.UID = myCustomer.UID, .URI = myCustomer.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            _customer.Name = _invoice.CoLastName
             invoice.Customer = _customer
 
             If Not String.IsNullOrEmpty(_invoice.PurchaseNumber) Then
@@ -328,7 +328,7 @@ Partial Public Class MyobApi
 
             Dim myCustomer As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Customer = GetApiCustomer(_invoice.CoLastName)
             Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CustomerLink With {.UID = myCustomer.UID, .URI = myCustomer.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            _customer.Name = _invoice.CoLastName
             invoice.Customer = _customer
 
             If Not String.IsNullOrEmpty(_invoice.PurchaseNumber) Then
@@ -420,10 +420,10 @@ Partial Public Class MyobApi
             _invoice = invoiceList.Item(0)
 
             Dim mySupplier As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier = GetApiSupplier(_invoice.CoLastName)
-            Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            Dim _supplier = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
+            _supplier.Name = _invoice.CoLastName
 
-            invoice.Supplier = _customer
+            invoice.Supplier = _supplier
             invoice.Date = _invoice.PurchaseDate
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
@@ -503,10 +503,10 @@ Partial Public Class MyobApi
             _invoice = invoiceList.Item(0)
 
             Dim mySupplier As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier = GetApiSupplier(_invoice.CoLastName)
-            Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            Dim _supplier = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
+            _supplier.Name = _invoice.CoLastName
 
-            invoice.Supplier = _customer
+            invoice.Supplier = _supplier
             invoice.Date = _invoice.PurchaseDate
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
@@ -579,10 +579,10 @@ Partial Public Class MyobApi
             _invoice = invoiceList.Item(0)
 
             Dim mySupplier As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier = GetApiSupplier(_invoice.CoLastName)
-            Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            Dim _supplier = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
+            _supplier.Name = _invoice.CoLastName
 
-            invoice.Supplier = _customer
+            invoice.Supplier = _supplier
             invoice.Date = _invoice.PurchaseDate
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
@@ -656,10 +656,10 @@ Partial Public Class MyobApi
             _invoice = invoiceList.Item(0)
 
             Dim mySupplier As Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier = GetApiSupplier(_invoice.CoLastName)
-            Dim _customer = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
-            CType(_customer, Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.CardLink).Name = _invoice.CoLastName
+            Dim _supplier = New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.SupplierLink With {.UID = mySupplier.UID, .URI = mySupplier.URI}
+            _supplier.Name = _invoice.CoLastName
 
-            invoice.Supplier = _customer
+            invoice.Supplier = _supplier
             invoice.Date = _invoice.PurchaseDate
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = OrderStatus.Open

@@ -352,7 +352,7 @@ Public Class MyobOdbc
                         0 & "," & _
                         _invoice.GSTAmount & "," & _
                         0 & "," & _
-                        CDbl(_invoice.FreightExTaxAmount) & "," & _
+                        _invoice.FreightExTaxAmount & "," & _
                         0 & ",'" & _
                        _invoice.FreightTaxCode & "'," & _
                         0 & "," & _
@@ -720,7 +720,7 @@ Public Class MyobOdbc
             0 & "," & _
             _invoice.GSTAmount & "," & _
             0 & "," & _
-            CDbl(_invoice.FreightExTaxAmount) & "," & _
+            _invoice.FreightExTaxAmount & "," & _
              0 & ",'" & _
             _invoice.FreightTaxCode & "'," & _
             0 & "," & _

@@ -1205,10 +1205,10 @@ Public Module globals
             End If
             Try
                 Dim strItemCode As String = ""
-                Dim strLayout As String = ""
+                Dim strWorkType As String = ""
                 Dim strCode As String = ""
                 Dim strDelStat As String = ""
-                Dim strWorkType As String = ""
+                Dim strLayout As String = ""
                 Dim blnISExtendedPrice As Boolean = False
                 Dim strColumn6 As String = ""
                 Dim blnISDefault As Boolean = False
@@ -1227,11 +1227,11 @@ Public Module globals
                             WriteLog("Default layout " & gstrDefault)
                         End If
                     Else
-                        strItemCode = "" : strLayout = "" : strWorkType = "" : strDelStat = "" : strCode = "" : strColumn6 = ""
+                        strItemCode = "" : strWorkType = "" : strLayout = "" : strDelStat = "" : strCode = "" : strColumn6 = ""
                         blnISExtendedPrice = False : blnISDefault = False
                         If strValues.Length > 0 Then strItemCode = strValues(0)
-                        If strValues.Length > 1 Then strLayout = strValues(1)
-                        If strValues.Length > 2 Then strWorkType = strValues(2)
+                        If strValues.Length > 1 Then strWorkType = strValues(1)
+                        If strValues.Length > 2 Then strLayout = strValues(2)
                         If strValues.Length > 3 Then strDelStat = strValues(3)
                         If strValues.Length > 4 Then strCode = strValues(4)
                         If strValues.Length > 5 Then
@@ -1248,13 +1248,13 @@ Public Module globals
                             End If
                         End If
 
-                        ghstItems.Add((strValues(0)), (New MyobLayoutAndCode(strLayout, strWorkType, strDelStat, strCode, blnISExtendedPrice, blnISDefault)))
+                        ghstItems.Add((strValues(0)), (New MyobLayoutAndCode(strWorkType, strLayout, strDelStat, strCode, blnISExtendedPrice, blnISDefault)))
                         ' checking whether IsDefault columns is set to "Y", if so then it is default setting.
                         If blnISDefault = True Then
                             gstrDefault = strCode
                             gstrDefaultDeliveryStatus = strDelStat
                             gstrDelStat = strDelStat
-                            gstrLayoutType = strWorkType
+                            gstrLayoutType = strLayout
                         End If
                     End If
                 End While
@@ -1371,7 +1371,7 @@ Public Module globals
             xmlroot.AppendChild(xmlele)
 
             xmlele = xmlDoc.CreateElement("MapTo")
-            xmlele.InnerText = Encrypt(gstrMapTo.ToString)
+            xmlele.InnerText = Encrypt(gstrMapTo)
             If LogConfiguration Then
                 WriteLog("Saving gstrMapTo" & " " & gstrMapTo)
             End If
@@ -1461,8 +1461,8 @@ Public Module globals
             xmlwrite.Close()
 
         Catch ee As Exception
-            MsgBox("Error Saving Configuration File " & ee.Message.ToString, MsgBoxStyle.Critical, "garroTia")
-            WriteLog("Error Saving Configuration File " & ee.Message.ToString)
+            MsgBox("Error Saving Configuration File " & ee.Message, MsgBoxStyle.Critical, "garroTia")
+            WriteLog("Error Saving Configuration File " & ee.Message)
         End Try
 
     End Sub
