@@ -1355,7 +1355,6 @@ Partial Public Class MyobApi
     Private Sub onSaveComplete(ByVal statusCode As HttpStatusCode, ByVal newURI As String)
         ps = ProcessStatus.Succeed
         strInsertResult = newURI
-        Dim hrefUri As Object = newURI
     End Sub
 
     ''' <summary>

@@ -947,7 +947,6 @@ Public Class MyobOdbc
             If gblnImport = False Then
                 CloseMyobConnection()
             End If
-            Dim return_value = False
             WriteLog(ex.ToString)
         Catch ex As Exception
             If gblnImport = False Then
@@ -955,7 +954,6 @@ Public Class MyobOdbc
             End If
 
             result = item.ItemName & " - " & ex.Message
-            Dim return_value = False
             WriteLog(ex.ToString)
         Finally
             If trans IsNot Nothing Then
@@ -1002,7 +1000,6 @@ Public Class MyobOdbc
             If gblnImport = False Then
                 CloseMyobConnection()
             End If
-            Dim return_value = False
             WriteLog(ex.ToString)
         Catch ex As Exception
             If gblnImport = False Then
@@ -1010,7 +1007,6 @@ Public Class MyobOdbc
             End If
 
             result = companyName & " - " & ex.Message
-            Dim return_value = False
             WriteLog(ex.ToString)
         Finally
             If trans IsNot Nothing Then
@@ -1170,7 +1166,6 @@ Public Class MyobOdbc
             If gblnImport = False Then
                 CloseMyobConnection()
             End If
-            Dim return_value = False
             WriteLog(ex.ToString)
         Catch ex As Exception
             If gblnImport = False Then
@@ -1178,7 +1173,6 @@ Public Class MyobOdbc
             End If
 
             result = companyName & " - " & ex.Message
-            Dim return_value = False
             WriteLog(ex.ToString)
         Finally
             If trans IsNot Nothing Then

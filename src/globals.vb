@@ -262,7 +262,6 @@ Public Module globals
         Else
             list.Sort(New InvoiceItemComparerDescending)
         End If
-        Dim x As Integer = list.Count
     End Sub
 
     Public Sub SortList(ByRef list As List(Of intoInvoice), ByVal sortorder As String)
@@ -278,7 +277,6 @@ Public Module globals
         Else
             list.Sort(Function(first, second) second.iDate.Ticks.CompareTo(first.iDate.Ticks))
         End If
-        Dim x As Integer = list.Count
     End Sub
 
     Public Sub CopyAndOverwriteConfigFiles(ByVal sName As String, ByVal dName As String)
