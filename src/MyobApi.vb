@@ -618,12 +618,12 @@ Partial Public Class MyobApi
                 ' total, in the order the notes are given.
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New MiscellaneousInvoiceLine()
-                        ' Add unknown details row
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newUnknownRow.Type = InvoiceLineType.Header
-                        newUnknownRow.Total = 0
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New MiscellaneousInvoiceLine()
+                        ' The note as a line of its own
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        noteLine.Type = InvoiceLineType.Header
+                        noteLine.Total = 0
+                        newInvoiceLines.Add(noteLine)
                     Next
                 End If
             Next
@@ -759,15 +759,15 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New ItemInvoiceLine()
-                        ' Add unknown details row
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newUnknownRow.Type = InvoiceLineType.Header
-                        newUnknownRow.Total = 0
-                        newUnknownRow.ShipQuantity = 0
-                        newUnknownRow.UnitPrice = 0
-                        newUnknownRow.DiscountPercent = 0
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New ItemInvoiceLine()
+                        ' The note as a line of its own
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        noteLine.Type = InvoiceLineType.Header
+                        noteLine.Total = 0
+                        noteLine.ShipQuantity = 0
+                        noteLine.UnitPrice = 0
+                        noteLine.DiscountPercent = 0
+                        newInvoiceLines.Add(noteLine)
                     Next
                 End If
             Next
@@ -877,12 +877,12 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New ServiceInvoiceLine()
-                        ' Add unknown details row
-                        newUnknownRow.Type = InvoiceLineType.Header
-                        newUnknownRow.Total = 0
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New ServiceInvoiceLine()
+                        ' The note as a line of its own
+                        noteLine.Type = InvoiceLineType.Header
+                        noteLine.Total = 0
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        newInvoiceLines.Add(noteLine)
                     Next
 
 
@@ -988,12 +988,12 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New MiscellaneousOrderLine()
-                        ' Add unknown details row
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newUnknownRow.Type = InvoiceLineType.Header
-                        newUnknownRow.Total = 0
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New MiscellaneousOrderLine()
+                        ' The note as a line of its own
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        noteLine.Type = InvoiceLineType.Header
+                        noteLine.Total = 0
+                        newInvoiceLines.Add(noteLine)
                     Next
 
 

@@ -85,12 +85,12 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New ProfessionalInvoiceLine()
-                        ' Add unknown details row
-                        newUnknownRow.Type = InvoiceLineType.Header
-                        newUnknownRow.Total = 0
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New ProfessionalInvoiceLine()
+                        ' The note as a line of its own
+                        noteLine.Type = InvoiceLineType.Header
+                        noteLine.Total = 0
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        newInvoiceLines.Add(noteLine)
                     Next
                 End If
             Next
@@ -183,14 +183,14 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New TimeBillingInvoiceLine()
-                        ' Add unknown details row
-                        newUnknownRow.Type = InvoiceLineType.Header
-                        newUnknownRow.Total = 0
-                        newUnknownRow.Hours = 0
-                        newUnknownRow.Rate = 0
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New TimeBillingInvoiceLine()
+                        ' The note as a line of its own
+                        noteLine.Type = InvoiceLineType.Header
+                        noteLine.Total = 0
+                        noteLine.Hours = 0
+                        noteLine.Rate = 0
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        newInvoiceLines.Add(noteLine)
                     Next
                 End If
             Next
@@ -286,15 +286,15 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New ItemOrderLine()
-                        ' Add unknown details row
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newUnknownRow.Type = OrderLineType.Header
-                        newUnknownRow.Total = 0
-                        newUnknownRow.ShipQuantity = 0
-                        newUnknownRow.UnitPrice = 0
-                        newUnknownRow.DiscountPercent = 0
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New ItemOrderLine()
+                        ' The note as a line of its own
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        noteLine.Type = OrderLineType.Header
+                        noteLine.Total = 0
+                        noteLine.ShipQuantity = 0
+                        noteLine.UnitPrice = 0
+                        noteLine.DiscountPercent = 0
+                        newInvoiceLines.Add(noteLine)
                     Next
                 End If
             Next
@@ -382,12 +382,12 @@ Partial Public Class MyobApi
 
                 If invoiceItem.mstrSummaryNotesExt IsNot Nothing Then
                     For Ctr = 0 To invoiceItem.mstrSummaryNotesExt.Length - 1
-                        Dim newUnknownRow As Object = New ServiceOrderLine()
-                        ' Add unknown details row
-                        newUnknownRow.Type = OrderLineType.Header
-                        newUnknownRow.Total = 0
-                        newUnknownRow.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
-                        newInvoiceLines.Add(newUnknownRow)
+                        Dim noteLine As Object = New ServiceOrderLine()
+                        ' The note as a line of its own
+                        noteLine.Type = OrderLineType.Header
+                        noteLine.Total = 0
+                        noteLine.Description = invoiceItem.mstrSummaryNotesExt(Ctr)
+                        newInvoiceLines.Add(noteLine)
                     Next
                 End If
             Next
