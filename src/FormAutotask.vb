@@ -830,13 +830,13 @@ headerskip:
             ' Adding the current time of day gives lines queued later on the same invoice date a
             ' later iDate.
             miscInv.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-            miscInv.gstrMapTo = gstrMapTo
+            miscInv.MapTo = gstrMapTo
             asInvoiceList.Add(miscInv)
 
         ElseIf strLayoutType = "Item" Then
             Dim itemInv As New intoInvoice
             i = 0
-            itemInv.gstrCountryDB = gstrCountryDB
+            itemInv.CountryDB = gstrCountryDB
             itemInv.InvoiceType = InvoiceType.Item
             itemInv.strLayoutType = strLayoutType
             itemInv.CoLastName = strCo_Last_Name
@@ -876,12 +876,12 @@ headerskip:
             itemInv.mstrSummaryNotesExt = strarrLongComment
             itemInv.bPutInvoiceNumber = isPutInvoiceNumber
             itemInv.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-            itemInv.gstrMapTo = gstrMapTo
+            itemInv.MapTo = gstrMapTo
             asInvoiceList.Add(itemInv)
         ElseIf strLayoutType = "Professional" Then 'professional
             i = 0
             Dim proInvoice As New intoInvoice
-            proInvoice.gstrCountryDB = gstrCountryDB
+            proInvoice.CountryDB = gstrCountryDB
             proInvoice.strLayoutType = strLayoutType
 
             proInvoice.InvoiceType = InvoiceType.Professional
@@ -907,12 +907,12 @@ headerskip:
             proInvoice.mstrSummaryNotesExt = strarrLongComment
             proInvoice.bPutInvoiceNumber = isPutInvoiceNumber
             proInvoice.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-            proInvoice.gstrMapTo = gstrMapTo
+            proInvoice.MapTo = gstrMapTo
             asInvoiceList.Add(proInvoice)
         ElseIf strLayoutType = "Time Billing" Then 'service
             i = 0
             Dim timeInvoice As New intoInvoice
-            timeInvoice.gstrCountryDB = gstrCountryDB
+            timeInvoice.CountryDB = gstrCountryDB
             timeInvoice.strLayoutType = strLayoutType
             timeInvoice.InvoiceType = InvoiceType.TimeBilling
             timeInvoice.Category = strCustomerSource
@@ -941,12 +941,12 @@ headerskip:
             timeInvoice.mstrSummaryNotesExt = strarrLongComment
             timeInvoice.bPutInvoiceNumber = isPutInvoiceNumber
             timeInvoice.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-            timeInvoice.gstrMapTo = gstrMapTo
+            timeInvoice.MapTo = gstrMapTo
             asInvoiceList.Add(timeInvoice)
         ElseIf strLayoutType = "Service" Then
             i = 0
             Dim serviceIn As New intoInvoice
-            serviceIn.gstrCountryDB = gstrCountryDB
+            serviceIn.CountryDB = gstrCountryDB
             serviceIn.strLayoutType = strLayoutType
             serviceIn.InvoiceType = InvoiceType.Service
             serviceIn.Category = strCustomerSource
@@ -983,7 +983,7 @@ headerskip:
             serviceIn.mstrSummaryNotesExt = strarrLongComment
             serviceIn.bPutInvoiceNumber = isPutInvoiceNumber
             serviceIn.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-            serviceIn.gstrMapTo = gstrMapTo
+            serviceIn.MapTo = gstrMapTo
             asInvoiceList.Add(serviceIn)
         End If
         ' Clears the item-level fields so the next item starts empty. Customer, invoice date,

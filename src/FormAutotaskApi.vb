@@ -728,13 +728,13 @@ Public Class FormAutotaskApi
         ' Adds the current time of day to the invoice date, so each line carries the moment it was
         ' built as well as its invoice date.
         ml.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-        ml.gstrMapTo = gstrMapTo
+        ml.MapTo = gstrMapTo
         asInvoiceList.Add(ml)
     End If
     If stsLayout = "Item" Then
         ml = New intoInvoice
         intCusInvNum = 0
-        ml.gstrCountryDB = gstrCountryDB
+        ml.CountryDB = gstrCountryDB
         ml.InvoiceType = InvoiceType.Item
         ml.strLayoutType = stsLayout
         ml.CoLastName = strCoLastName
@@ -774,13 +774,13 @@ Public Class FormAutotaskApi
         ml.mstrSummaryNotesExt = descList
         ml.bPutInvoiceNumber = bPutInvoiceNumber
         ml.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-        ml.gstrMapTo = gstrMapTo
+        ml.MapTo = gstrMapTo
         asInvoiceList.Add(ml)
     End If
     If stsLayout = "Professional" Then
         ml = New intoInvoice
         intCusInvNum = 0
-        ml.gstrCountryDB = gstrCountryDB
+        ml.CountryDB = gstrCountryDB
         ml.strLayoutType = stsLayout
         ml.InvoiceType = InvoiceType.Professional
         ml.SaleDate = dtInvoiceDate
@@ -806,13 +806,13 @@ Public Class FormAutotaskApi
         ml.mstrSummaryNotesExt = descList
         ml.bPutInvoiceNumber = bPutInvoiceNumber
         ml.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-        ml.gstrMapTo = gstrMapTo
+        ml.MapTo = gstrMapTo
         asInvoiceList.Add(ml)
     End If
     If stsLayout = "Time Billing" Then
         intCusInvNum = 0
         ml = New intoInvoice
-        ml.gstrCountryDB = gstrCountryDB
+        ml.CountryDB = gstrCountryDB
         ml.strLayoutType = stsLayout
         ml.InvoiceType = InvoiceType.TimeBilling
         ml.Category = strCategory
@@ -840,13 +840,13 @@ Public Class FormAutotaskApi
         ml.mstrSummaryNotesExt = descList
         ml.bPutInvoiceNumber = bPutInvoiceNumber
         ml.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-        ml.gstrMapTo = gstrMapTo
+        ml.MapTo = gstrMapTo
         asInvoiceList.Add(ml)
     End If
     If stsLayout = "Service" Then
         intCusInvNum = 0
         ml = New intoInvoice
-        ml.gstrCountryDB = gstrCountryDB
+        ml.CountryDB = gstrCountryDB
         ml.strLayoutType = stsLayout
         ml.InvoiceType = InvoiceType.Service
         ml.Category = strCategory
@@ -883,7 +883,7 @@ Public Class FormAutotaskApi
         ml.mstrSummaryNotesExt = descList
         ml.bPutInvoiceNumber = bPutInvoiceNumber
         ml.iDate = dtInvoiceDate + DateTime.Now.TimeOfDay
-        ml.gstrMapTo = gstrMapTo
+        ml.MapTo = gstrMapTo
         asInvoiceList.Add(ml)
     End If
     ' Clears the per-line fields so the next line does not inherit ticket or time-entry values

@@ -1119,14 +1119,14 @@ Public Class FormITQuoter
 
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
 
                                     Case "Item"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
 
                                         item.InvoiceType = InvoiceType.Item
                                         item.strLayoutType = strLayout
@@ -1176,14 +1176,14 @@ Public Class FormITQuoter
 
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
 
                                     Case "Professional"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
                                         item.strLayoutType = strLayout
                                         item.InvoiceType = InvoiceType.Professional
                                         item.SaleDate = itemSuppDate
@@ -1218,14 +1218,14 @@ Public Class FormITQuoter
                                         End If
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
 
                                     Case "Service"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
                                         item.strLayoutType = strLayout
                                         item.InvoiceType = InvoiceType.Service
                                         item.Category = ""
@@ -1270,13 +1270,13 @@ Public Class FormITQuoter
                                         End If
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
                                     Case "Time Billing"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
                                         item.strLayoutType = strLayout
                                         item.InvoiceType = InvoiceType.TimeBilling
                                         item.Category = ""
@@ -1318,7 +1318,7 @@ Public Class FormITQuoter
                                         End If
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
 
@@ -1361,13 +1361,13 @@ Public Class FormITQuoter
 
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
                                     Case "Item"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
 
                                         item.InvoiceType = InvoiceType.Item
                                         item.strLayoutType = strLayout
@@ -1416,14 +1416,14 @@ Public Class FormITQuoter
 
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
 
                                     Case "Professional"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
                                         item.strLayoutType = strLayout
                                         item.InvoiceType = InvoiceType.Professional
                                         item.PurchaseDate = itemSuppDate
@@ -1458,13 +1458,13 @@ Public Class FormITQuoter
 
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
                                     Case "Service"
 
                                         Dim item As intoInvoice = New intoInvoice()
-                                        item.gstrCountryDB = gstrCountryDB
+                                        item.CountryDB = gstrCountryDB
                                         item.strLayoutType = strLayout
                                         item.InvoiceType = InvoiceType.Service
                                         item.Category = ""
@@ -1509,7 +1509,7 @@ Public Class FormITQuoter
 
                                         item.bPutInvoiceNumber = blnInvoicePut
                                         item.iDate = CDate(itemSuppDate) + Date.Now.TimeOfDay
-                                        item.gstrMapTo = gstrMapTo
+                                        item.MapTo = gstrMapTo
                                         asInvoiceList.Add(item)
 
                                 End Select

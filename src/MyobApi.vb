@@ -557,7 +557,7 @@ Partial Public Class MyobApi
             ' Number", compared without regard to case. Otherwise Number is left unset. Because
             ' And evaluates both sides, gstrMapTo must not be Nothing even when bPutInvoiceNumber
             ' is False.
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of MiscellaneousInvoiceLine)
             For Each invoiceItem As intoInvoice In invoiceList
@@ -692,7 +692,7 @@ Partial Public Class MyobApi
             ' names in ApiGetDeliveryStatus.
             _invoice.DeliveryStatus = _invoice.DeliveryStatus.Replace(" ", "")
             invoice.InvoiceDeliveryStatus = ApiGetDeliveryStatus(_invoice.DeliveryStatus)
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of ItemInvoiceLine)
             For Each invoiceItem As intoInvoice In invoiceList
@@ -825,7 +825,7 @@ Partial Public Class MyobApi
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of ServiceInvoiceLine)
             For Each invoiceItem As intoInvoice In invoiceList
@@ -936,7 +936,7 @@ Partial Public Class MyobApi
             invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
             invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
             invoice.JournalMemo = _invoice.Memo
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of MiscellaneousOrderLine)
             For Each invoiceItem As intoInvoice In invoiceList

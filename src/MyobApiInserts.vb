@@ -51,7 +51,7 @@ Partial Public Class MyobApi
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of ProfessionalInvoiceLine)
             For Each invoiceItem As intoInvoice In invoiceList
@@ -144,7 +144,7 @@ Partial Public Class MyobApi
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of TimeBillingInvoiceLine)
             For Each invoiceItem As intoInvoice In invoiceList
@@ -244,7 +244,7 @@ Partial Public Class MyobApi
             invoice.JournalMemo = _invoice.Memo
             _invoice.DeliveryStatus = _invoice.DeliveryStatus.Replace(" ", "")
             invoice.InvoiceDeliveryStatus = ApiGetDeliveryStatus(_invoice.DeliveryStatus)
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of ItemOrderLine)
             For Each invoiceItem As intoInvoice In invoiceList
@@ -349,7 +349,7 @@ Partial Public Class MyobApi
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
             Dim newInvoiceLines = New List(Of ServiceOrderLine)
             For Each invoiceItem As intoInvoice In invoiceList

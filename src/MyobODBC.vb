@@ -224,7 +224,7 @@ Public Class MyobOdbc
             strInsert = "INSERT INTO Import_Miscellaneous_Sales ("
             strInsert &= "Category, CoLastName, SaleDate, CustomersNumber, Description, AccountNumber, ExTaxAmount, IncTaxAmount, " & _
            "Memo, TaxCode, SalespersonLastName, SalespersonFirstName, GSTAmount, SaleStatus"
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
             strInsert = strInsert & ") VALUES ("
             strInsert = strInsert & "'" & _invoice.Category & "','" & _
              _invoice.CoLastName & "','" & _
@@ -241,7 +241,7 @@ Public Class MyobOdbc
             _invoice.GSTAmount & ",'" & _
              _invoice.SaleStatus & "'"
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then
                 strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
             End If
 
@@ -259,7 +259,7 @@ Public Class MyobOdbc
                     strInsert = "INSERT INTO Import_Miscellaneous_Sales ("
                     strInsert &= "Category, CoLastName, SaleDate, CustomersNumber, Description, AccountNumber, ExTaxAmount, IncTaxAmount, " & _
                    "Memo, TaxCode, SalespersonLastName, SalespersonFirstName, GSTAmount, SaleStatus"
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
                     strInsert = strInsert & ") VALUES ("
 
                     strInsert = strInsert & "'" & _invoice.Category & "','" & _
@@ -273,7 +273,7 @@ Public Class MyobOdbc
                      _invoice.SalespersonFirstName & "'," & _
                      0 & ",'" & _
                      _invoice.SaleStatus & "'"
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then
                         strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
                     End If
 
@@ -303,13 +303,13 @@ Public Class MyobOdbc
             Dim strInsert As String = ""
 
 
-            If _invoice.gstrCountryDB = "AUS" Then
+            If _invoice.CountryDB = "AUS" Then
                 priceCol = "ExTaxPrice"
             End If
 
             strInsert = "INSERT INTO Import_Item_Sales ("
 
-            If _invoice.gstrCountryDB = "AUS" Then
+            If _invoice.CountryDB = "AUS" Then
                 strInsert &= ("CoLastName,  AddressLine1, AddressLine2, AddressLine3, AddressLine4, InvoiceNumber, " & _
                 "SaleDate, CustomersNumber, ItemNumber, DeliveryStatus, Quantity, Description, " & priceCol & ", IncTaxPrice, Discount, ExTaxTotal, " & _
                 "IncTaxTotal, Comment, Memo, SalespersonLastName, SalespersonFirstName, TaxCode, NonGSTLCTAmount, " & _
@@ -322,10 +322,10 @@ Public Class MyobOdbc
                 "GSTAmount, " & _
                 "FreightTaxCode, FreightGSTAmount, SaleStatus, ShippingDate")
             End If
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
 
 
-            If _invoice.gstrCountryDB = "AUS" Then
+            If _invoice.CountryDB = "AUS" Then
                 strInsert = strInsert & ") VALUES ('" & _
                         _invoice.CoLastName & "','" & _
                         _invoice.AddressLine1 & "','" & _
@@ -392,7 +392,7 @@ Public Class MyobOdbc
             End If
 
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then
                 strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
             End If
 
@@ -409,7 +409,7 @@ Public Class MyobOdbc
                     strInsert = "INSERT INTO Import_Item_Sales ("
 
 
-                    If _invoice.gstrCountryDB = "AUS" Then
+                    If _invoice.CountryDB = "AUS" Then
                         strInsert &= ("CoLastName,  AddressLine1, AddressLine2, AddressLine3, AddressLine4, InvoiceNumber, " & _
                         "SaleDate, CustomersNumber, ItemNumber, DeliveryStatus, Quantity, Description, " & priceCol & ", IncTaxPrice, Discount, ExTaxTotal, " & _
                         "IncTaxTotal, Comment, Memo, SalespersonLastName, SalespersonFirstName, TaxCode, NonGSTLCTAmount, " & _
@@ -422,7 +422,7 @@ Public Class MyobOdbc
                         "GSTAmount, " & _
                         "FreightTaxCode, FreightGSTAmount, SaleStatus, ShippingDate")
                     End If
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
                     If gstrCountryDB = "AUS" Then
                         strInsert = strInsert & ") VALUES ('" & _
                                 _invoice.CoLastName & "','" & _
@@ -477,7 +477,7 @@ Public Class MyobOdbc
                     End If
 
 
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then
                         strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
                     End If
 
@@ -514,7 +514,7 @@ Public Class MyobOdbc
             "TaxCode, SalespersonLastName, SalespersonFirstName, GSTAmount, SaleStatus, " & _
             "DetailDate")
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
 
             strInsert = strInsert & ") VALUES ("
             strInsert = strInsert & "'" & _
@@ -535,7 +535,7 @@ Public Class MyobOdbc
                 _invoice.SaleStatus & "','" & _
                 _invoice.DetailDate & "'"
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
             strInsert = strInsert & ")"
             If LogConfiguration Then
                 WriteLog(strInsert)
@@ -572,7 +572,7 @@ Public Class MyobOdbc
                      0 & ",'" & _
                       _invoice.SaleStatus & "','" & _
                      _invoice.DetailDate & "'"
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then
                         strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
                     End If
 
@@ -604,7 +604,7 @@ Public Class MyobOdbc
             "HoursUnits, Rate,ActivityID, ExTaxAmount, IncTaxAmount, Comment, Memo, TaxCode, SalespersonLastName, " & _
             "SalespersonFirstName, GSTAmount, SaleStatus, DetailDate")
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
 
             strInsert = strInsert & ") VALUES ("
             strInsert = strInsert & "'" & _invoice.Category & "','" & _
@@ -627,7 +627,7 @@ Public Class MyobOdbc
                 _invoice.SaleStatus & "','" & _
                 _invoice.DetailDate & "'"
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
             strInsert = strInsert & ")"
             If LogConfiguration Then
                 WriteLog(strInsert)
@@ -644,7 +644,7 @@ Public Class MyobOdbc
                 "HoursUnits, Rate,ActivityID, ExTaxAmount, IncTaxAmount, Comment, Memo, TaxCode, SalespersonLastName, " & _
                 "SalespersonFirstName, GSTAmount, SaleStatus, DetailDate")
 
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
 
                     strInsert = strInsert & ") VALUES ("
                     strInsert = strInsert & "'" & _invoice.Category & "','" & _
@@ -663,7 +663,7 @@ Public Class MyobOdbc
                          _invoice.SaleStatus & "','" & _
                          _invoice.DetailDate & "'"
 
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then
                         strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
                     End If
 
@@ -696,7 +696,7 @@ Public Class MyobOdbc
             "AccountNumber, DeliveryStatus, Description, ExTaxAmount, IncTaxAmount, Comment, Memo, SalespersonLastName, " & _
             "SalespersonFirstName, TaxCode, NonGSTLCTAmount, GSTAmount, LCTAmount, FreightExTaxAmount, FreightIncTaxAmount, " & _
             "FreightTaxCode, FreightNonGSTLCTAmount, FreightGSTAmount, FreightLCTAmount, SaleStatus, ShippingDate"
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
 
             strInsert = strInsert & ") VALUES ("
             strInsert = strInsert & "'" & _invoice.Category & "','" & _
@@ -729,7 +729,7 @@ Public Class MyobOdbc
               _invoice.SaleStatus & "','" & _
               _invoice.ShippingDate & "'"
 
-            If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
+            If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
             strInsert = strInsert & ")"
             If LogConfiguration Then
                 WriteLog(strInsert)
@@ -746,7 +746,7 @@ Public Class MyobOdbc
                     "SalespersonFirstName, TaxCode, NonGSTLCTAmount, GSTAmount, LCTAmount, FreightExTaxAmount, FreightIncTaxAmount, " & _
                     "FreightTaxCode, FreightNonGSTLCTAmount, FreightGSTAmount, FreightLCTAmount, SaleStatus, ShippingDate"
 
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ", InvoiceNumber"
 
                     strInsert = strInsert & ") VALUES ("
 
@@ -774,7 +774,7 @@ Public Class MyobOdbc
                           _invoice.SaleStatus & "','" & _
                           _invoice.ShippingDate & "'"
 
-                    If _invoice.bPutInvoiceNumber And _invoice.gstrMapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
+                    If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then strInsert = strInsert & ",'" & _invoice.InvoiceNumber & "'"
                     strInsert = strInsert & ")"
                     If LogConfiguration Then
                         WriteLog(strInsert)
@@ -1236,14 +1236,14 @@ Public Class MyobOdbc
             Dim strInsert As String = ""
 
 
-            If _invoice.gstrCountryDB = "AUS" Then
+            If _invoice.CountryDB = "AUS" Then
                 priceCol = "ExTaxPrice"
             End If
 
             strInsert = "INSERT INTO Import_Item_Purchases ("
 
 
-            If _invoice.gstrCountryDB = "AUS" Then
+            If _invoice.CountryDB = "AUS" Then
                 strInsert &= ("CoLastName,  AddressLine1, AddressLine2, AddressLine3, AddressLine4, PurchaseDate, PurchaseNumber, " & _
                 "ItemNumber, DeliveryStatus, Quantity, Description, " & priceCol & ", IncTaxPrice, Discount, ExTaxTotal, " & _
                 "IncTaxTotal, Comment, Memo, TaxCode, NonGSTImportAmount, " & _
@@ -1258,7 +1258,7 @@ Public Class MyobOdbc
             End If
 
             strInsert &= ", SuppliersNumber"
-            If _invoice.gstrCountryDB = "AUS" Then
+            If _invoice.CountryDB = "AUS" Then
                 strInsert = strInsert & ") VALUES ('" & _
                         _invoice.CoLastName & "','" & _
                         _invoice.AddressLine1 & "','" & _

@@ -62,8 +62,8 @@ Public Class intoInvoice
 
     Public Property bPutInvoiceNumber As Boolean
     Public Property mstrSummaryNotesExt As String()
-    Public Property gstrCountryDB As String
-    Public Property gstrMapTo As String
+    Public Property CountryDB As String
+    Public Property MapTo As String
     Public Property strLayoutType As String
     Public Property iDate As DateTime
 

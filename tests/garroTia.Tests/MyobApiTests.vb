@@ -41,12 +41,12 @@ Public Class MyobApiTests
                    UseApiMyob()
                    Dim myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
                    ' Filled as FormAutotask's Importit does for the API (description unquoted).
-                   Dim service As New intoInvoice With {.InvoiceType = InvoiceType.Service, .gstrCountryDB = "AUS",
+                   Dim service As New intoInvoice With {.InvoiceType = InvoiceType.Service, .CountryDB = "AUS",
                        .Category = "", .CoLastName = "Acme Engineering Pty Ltd", .SaleDate = #3/1/2024#,
                        .AccountNumber = "42000", .DeliveryStatus = "P", .Description = "Onsite support",
                        .ExTaxAmount = 100, .IncTaxAmount = 110, .GSTAmount = 10, .TaxCode = "GST", .FreightTaxCode = "GST",
                        .Comment = "", .Memo = "Imported", .SaleStatus = "I", .InvoiceNumber = "00000777",
-                       .bPutInvoiceNumber = True, .gstrMapTo = "Invoice Number", .ShippingDate = #3/1/2024#}
+                       .bPutInvoiceNumber = True, .MapTo = "Invoice Number", .ShippingDate = #3/1/2024#}
                    Assert.False(myob.IsExistingInvoice("00000777"))
                    Assert.True(myob.AddInvoice(New List(Of intoInvoice) From {service}))
                    Assert.True(myob.IsExistingInvoice("00000777"))

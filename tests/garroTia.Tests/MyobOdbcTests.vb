@@ -73,18 +73,18 @@ Public Class MyobOdbcTests
                    UseOdbcMyob()
                    Dim myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
                    ' Filled as FormAutotask's Importit does; the description arrives quoted for ODBC.
-                   Dim service As New intoInvoice With {.InvoiceType = InvoiceType.Service, .gstrCountryDB = "AUS",
+                   Dim service As New intoInvoice With {.InvoiceType = InvoiceType.Service, .CountryDB = "AUS",
                        .Category = "", .CoLastName = "Acme Pty Ltd", .SaleDate = #3/1/2024#, .CustomersNumber = "",
                        .AccountNumber = "41000", .DeliveryStatus = "P", .Description = "'Onsite support'",
                        .ExTaxAmount = 100, .IncTaxAmount = 110, .GSTAmount = 10, .TaxCode = "GST", .FreightTaxCode = "GST",
                        .Comment = "", .Memo = "Imported", .SaleStatus = "I", .InvoiceNumber = "00000202",
-                       .bPutInvoiceNumber = True, .gstrMapTo = "Invoice Number", .ShippingDate = #3/1/2024#}
-                   Dim item As New intoInvoice With {.InvoiceType = InvoiceType.Item, .gstrCountryDB = "AUS",
+                       .bPutInvoiceNumber = True, .MapTo = "Invoice Number", .ShippingDate = #3/1/2024#}
+                   Dim item As New intoInvoice With {.InvoiceType = InvoiceType.Item, .CountryDB = "AUS",
                        .CoLastName = "Acme Pty Ltd", .SaleDate = #3/1/2024#, .CustomersNumber = "", .ItemNumber = "HW-100",
                        .DeliveryStatus = "P", .Quantity = 2, .Description = "'Laptop'", .exTaxPrice = 1000, .IncTaxPrice = 1100,
                        .ExTaxTotal = 2000, .IncTaxTotal = 2200, .GSTAmount = 200, .TaxCode = "GST", .FreightTaxCode = "GST",
                        .Comment = "", .Memo = "Imported", .SaleStatus = "I", .InvoiceNumber = "00000203",
-                       .bPutInvoiceNumber = False, .gstrMapTo = "Invoice Number", .ShippingDate = #3/1/2024#}
+                       .bPutInvoiceNumber = False, .MapTo = "Invoice Number", .ShippingDate = #3/1/2024#}
                    Assert.True(myob.AddInvoice(New List(Of intoInvoice) From {service}))
                    Assert.True(myob.AddInvoice(New List(Of intoInvoice) From {item}))
 
