@@ -14,7 +14,6 @@ Public Class FormConfigMyob
     ''' and close.
     ''' </summary>
     Private _closeOnSave As Boolean = False
-    Private _lastSaveSucceeded As Boolean = False
     Private odbcVersion As String = "V9"
     Private _companyFileId As String = String.Empty
 
@@ -191,8 +190,7 @@ Public Class FormConfigMyob
         connectionChanged = False
     End Sub
 
-    Private Sub SaveConfiguration()
-        _lastSaveSucceeded = False
+    Private Function SaveConfiguration() As Boolean
         Try
             WriteLog("Saving MYOB Settings")
 
@@ -219,7 +217,7 @@ Public Class FormConfigMyob
                     globals.EncryptDataTable(table,
                                              globals.MyobSettingsFileName)
                 Else
-                    Exit Sub
+                    Return False
                 End If
 
             ElseIf gAPI.Visible Then
@@ -244,7 +242,7 @@ Public Class FormConfigMyob
                     globals.EncryptDataTable(table,
                                              globals.MyobSettingsFileName)
                 Else
-                    Exit Sub
+                    Return False
                 End If
 
             End If
@@ -254,10 +252,9 @@ Public Class FormConfigMyob
             MsgBox(ex.Message,
                    MsgBoxStyle.Critical,
                    "MYOB")
-            Exit Sub
+            Return False
         End Try
 
-        _lastSaveSucceeded = True
         ' A validation failure or exception returns earlier, so the form stays open. Save without
         ' exit shows no message.
         If _closeOnSave Then
@@ -267,7 +264,8 @@ Public Class FormConfigMyob
             Me.Close()
         End If
 
-    End Sub
+        Return True
+    End Function
 
     Private Function CreateSettingsTable() As DataTable
         ' Holds the columns for both connection types. All columns are untyped, so every value is
@@ -410,11 +408,11 @@ Public Class FormConfigMyob
 
         btnSaveOnly.Enabled = False
         _closeOnSave = False
-        SaveConfiguration()
+        Dim saved As Boolean = SaveConfiguration()
 
         btnSaveOnly.Enabled = True
         ' Reloading resets connectionChanged, so Test Connection works right after saving.
-        If _lastSaveSucceeded Then
+        If saved Then
             LoadConfiguration()
         End If
     End Sub
