@@ -1186,7 +1186,6 @@ Public Module globals
                     End If
                 End If
             End While
-            r.Close()
         Catch ex As Exception
             FormMain.MainStatus.Text = ("Error - " & ex.Message)
             WriteLog("Error - " & ex.Message)
@@ -1577,8 +1576,6 @@ Public Module globals
             dbConn.Open()
             Dim dbCmd As SqlCommand = New SqlCommand(sqlString, dbConn)
             dbCmd.ExecuteNonQuery()
-            dbConn.Close()
-            dbConn.Dispose()
         End Using
 
     End Sub
