@@ -32,8 +32,8 @@ Partial Public Class MyobApi
         Succeed
     End Enum
     ''' <summary>
-    ''' This is shared by every instance. onSaveComplete and OnError set it when an asynchronous
-    ''' insert finishes.
+    ''' This is shared by every instance. onSaveComplete sets it when an asynchronous insert
+    ''' finishes, and OnError when an insert fails.
     ''' </summary>
     Private Shared ps As ProcessStatus
     Dim strInsertResult As String = String.Empty
@@ -373,12 +373,11 @@ Partial Public Class MyobApi
         _item.ExpenseAccount = New AccountLink With {.UID = expAccount.UID}
 
         ' Get the tax codes
-        Dim taxCode As TaxCode = GetTaxCode("GST")
+        Dim taxCode As TaxCode = GetTaxCodeAsPerCompanyFile("GST")
 
         ' Populate the selling details of the item
         Dim itemSellingDetails As New ItemSellingDetails()
-        ' Buying and selling share the one GST code from GetTaxCode. That lookup has no S15
-        ' fallback, so the file must hold a GST code.
+        ' Buying and selling share the one code from GetTaxCodeAsPerCompanyFile: GST, else S15.
         With itemSellingDetails
             .TaxCode = New TaxCodeLink With {.UID = taxCode.UID}
         End With
@@ -406,9 +405,9 @@ Partial Public Class MyobApi
             newUri = objService.Insert(_companyfile, _item, myCredentials, ErrorLevel.WarningsAsErrors)
         Catch ex As Exception
 
-            ' The asynchronous retry reports through onSaveComplete or OnError. newUri stays
+            ' The failure is reported through OnError and nothing is sent again. newUri stays
             ' Nothing, so this call returns "False".
-            objService.Insert(_companyfile, _item, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
         End Try
 
         Return Not String.IsNullOrWhiteSpace(newUri)
@@ -547,11 +546,10 @@ Partial Public Class MyobApi
             ' date falls back to the sale date.
             invoice.PromisedDate = IIf(_invoice.ShippingDate.Year = 1, _invoice.SaleDate, _invoice.ShippingDate)
             invoice.Status = SaleStatus.Open
-            ' Amounts are sent ex-tax. The header subtotal and total come from the first row only,
-            ' not from a sum over the lines.
+            ' Amounts are sent ex-tax. The header subtotal and total are the sums over the rows.
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.JournalMemo = _invoice.Memo
             ' The number is set only when the flag is on and the mapping target is "Invoice
             ' Number", compared without regard to case. Otherwise Number is left unset. Because
@@ -641,10 +639,9 @@ Partial Public Class MyobApi
         Catch ex As Exception
 
             ' Any exception in the Try block lands here, including one thrown by a lookup part-way
-            ' through the lines. The invoice is then sent again asynchronously as built up to that
-            ' point. Its outcome reaches onSaveComplete or OnError, and this call returns False
-            ' either way.
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            ' through the lines. It is reported through OnError, the invoice built up to that point
+            ' is not sent, and this call returns False.
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -683,8 +680,8 @@ Partial Public Class MyobApi
             invoice.IsTaxInclusive = False
             ' Item invoices take header amounts from the Total fields, while miscellaneous and
             ' service invoices use the Amount fields.
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxTotal)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxTotal)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxTotal))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxTotal))
             invoice.Freight = Convert.ToDecimal(_invoice.FreightExTaxAmount)
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
@@ -702,10 +699,10 @@ Partial Public Class MyobApi
                 newInvoiceLine.ShipQuantity = invoiceItem.Quantity
                 newInvoiceLine.UnitPrice = invoiceItem.exTaxPrice
                 newInvoiceLine.DiscountPercent = invoiceItem.Discount
-                ' The line total is quantity times ex-tax price rounded to 2 places, and
-                ' DiscountPercent is not applied to it. Math.Round rounds a midpoint to the even
-                ' digit by default, so 10.125 becomes 10.12 while 10.135 becomes 10.14.
-                newInvoiceLine.Total = Math.Round(Convert.ToDecimal(invoiceItem.Quantity * invoiceItem.exTaxPrice), 2)
+                ' The line total is quantity times ex-tax price less DiscountPercent, rounded to 2
+                ' places. Math.Round rounds a midpoint to the even digit by default, so 10.125
+                ' becomes 10.12 while 10.135 becomes 10.14.
+                newInvoiceLine.Total = Math.Round(Convert.ToDecimal(invoiceItem.Quantity * invoiceItem.exTaxPrice * (1 - invoiceItem.Discount / 100)), 2)
 
                 Dim _ItemLink = New ItemLink()
                 If stopImport = True Then
@@ -780,7 +777,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -819,8 +816,8 @@ Partial Public Class MyobApi
             _invoice.DeliveryStatus = _invoice.DeliveryStatus.Replace(" ", "")
             invoice.InvoiceDeliveryStatus = ApiGetDeliveryStatus(_invoice.DeliveryStatus)
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = New Decimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.Freight = Convert.ToDecimal(_invoice.FreightExTaxAmount)
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
@@ -897,7 +894,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -933,8 +930,8 @@ Partial Public Class MyobApi
             invoice.PromisedDate = IIf(_invoice.ShippingDate.Year = 1, _invoice.SaleDate, _invoice.ShippingDate)
             invoice.Status = OrderStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.JournalMemo = _invoice.Memo
             If _invoice.bPutInvoiceNumber And _invoice.MapTo.ToUpper = "Invoice Number".ToUpper Then invoice.Number = _invoice.InvoiceNumber
 
@@ -1013,7 +1010,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -1544,8 +1541,8 @@ Partial Public Class MyobApi
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.JournalMemo = _invoice.Memo
             ' The bill number is always taken from PurchaseNumber. There is no mapping flag here,
             ' unlike the sales path.
@@ -1619,7 +1616,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try

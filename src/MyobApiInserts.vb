@@ -46,8 +46,8 @@ Partial Public Class MyobApi
             _invoice.DeliveryStatus = _invoice.DeliveryStatus.Replace(" ", "")
             invoice.InvoiceDeliveryStatus = ApiGetDeliveryStatus(_invoice.DeliveryStatus)
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
 
@@ -103,7 +103,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -139,8 +139,8 @@ Partial Public Class MyobApi
             _invoice.DeliveryStatus = _invoice.DeliveryStatus.Replace(" ", "")
             invoice.InvoiceDeliveryStatus = ApiGetDeliveryStatus(_invoice.DeliveryStatus)
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
 
@@ -203,7 +203,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -237,8 +237,8 @@ Partial Public Class MyobApi
             End If
             invoice.Status = OrderStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxTotal)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxTotal)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxTotal))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxTotal))
             invoice.Freight = Convert.ToDecimal(_invoice.FreightExTaxAmount)
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
@@ -254,7 +254,7 @@ Partial Public Class MyobApi
                 newInvoiceLine.ShipQuantity = invoiceItem.Quantity
                 newInvoiceLine.UnitPrice = invoiceItem.exTaxPrice
                 newInvoiceLine.DiscountPercent = invoiceItem.Discount
-                newInvoiceLine.Total = Math.Round(Convert.ToDecimal(invoiceItem.Quantity * invoiceItem.exTaxPrice), 2)
+                newInvoiceLine.Total = Math.Round(Convert.ToDecimal(invoiceItem.Quantity * invoiceItem.exTaxPrice * (1 - invoiceItem.Discount / 100)), 2)
 
                 Dim _ItemLink = New ItemLink()
                 If stopImport = True Then
@@ -307,7 +307,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -343,8 +343,8 @@ Partial Public Class MyobApi
             _invoice.DeliveryStatus = _invoice.DeliveryStatus.Replace(" ", "")
             invoice.InvoiceDeliveryStatus = ApiGetDeliveryStatus(_invoice.DeliveryStatus)
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.Freight = Convert.ToDecimal(_invoice.FreightExTaxAmount)
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
@@ -400,7 +400,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -428,8 +428,8 @@ Partial Public Class MyobApi
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxTotal)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxTotal)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxTotal))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxTotal))
             invoice.Freight = Convert.ToDecimal(_invoice.FreightExTaxAmount)
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
@@ -444,7 +444,7 @@ Partial Public Class MyobApi
                 newInvoiceLine.BillQuantity = invoiceItem.Quantity
                 newInvoiceLine.UnitPrice = invoiceItem.exTaxPrice
                 newInvoiceLine.DiscountPercent = invoiceItem.Discount
-                newInvoiceLine.Total = Math.Round(Convert.ToDecimal(invoiceItem.Quantity * invoiceItem.exTaxPrice), 2)
+                newInvoiceLine.Total = Math.Round(Convert.ToDecimal(invoiceItem.Quantity * invoiceItem.exTaxPrice * (1 - invoiceItem.Discount / 100)), 2)
 
                 Dim _ItemLink = New ItemLink()
                 If stopImport = True Then
@@ -483,7 +483,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -511,8 +511,8 @@ Partial Public Class MyobApi
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
             invoice.Number = _invoice.PurchaseNumber
@@ -559,7 +559,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -587,8 +587,8 @@ Partial Public Class MyobApi
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = PurchaseStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.Freight = Convert.ToDecimal(_invoice.FreightExTaxAmount)
             invoice.Comment = _invoice.Comment
             invoice.JournalMemo = _invoice.Memo
@@ -636,7 +636,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try
@@ -664,8 +664,8 @@ Partial Public Class MyobApi
             invoice.ShipToAddress = companyInfo.CompanyName + vbCrLf + companyInfo.Address
             invoice.Status = OrderStatus.Open
             invoice.IsTaxInclusive = False
-            invoice.Subtotal = Convert.ToDecimal(_invoice.ExTaxAmount)
-            invoice.TotalAmount = Convert.ToDecimal(_invoice.IncTaxAmount)
+            invoice.Subtotal = invoiceList.Sum(Function(i) Convert.ToDecimal(i.ExTaxAmount))
+            invoice.TotalAmount = invoiceList.Sum(Function(i) Convert.ToDecimal(i.IncTaxAmount))
             invoice.JournalMemo = _invoice.Memo
             invoice.Number = _invoice.PurchaseNumber
             invoice.SupplierInvoiceNumber = _invoice.SuppliersNumber
@@ -710,7 +710,7 @@ Partial Public Class MyobApi
 
         Catch ex As Exception
 
-            invoiceService.Insert(_companyfile, invoice, myCredentials, AddressOf onSaveComplete, AddressOf OnError, ErrorLevel.WarningsAsErrors)
+            OnError(Nothing, ex)
 
             Return False
         End Try

@@ -54,6 +54,34 @@ Public Class MyobApiTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A two-row miscellaneous invoice is headed by the sums of its rows; an item line's total takes
+    ''' its discount; an item is added to the NZ sample file, which has S15 and no GST code.
+    ''' </summary>
+    <Fact>
+    Public Sub InvoiceAmountsFollowTheRowsAndAnItemTakesTheFilesTaxCode()
+        Ui.Run(Sub()
+                   UseTempConfigFolder()
+                   UseApiMyob()
+                   Dim myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
+                   Dim row = Function(type As InvoiceType, amount As Double) New intoInvoice With {.InvoiceType = type, .CoLastName = "Acme Engineering Pty Ltd",
+                       .SaleDate = #3/1/2024#, .AccountNumber = "42000", .ItemNumber = "HW-100", .Description = "Support", .ExTaxAmount = amount, .IncTaxAmount = amount * 1.1,
+                       .Quantity = 2, .exTaxPrice = amount, .Discount = 10, .ExTaxTotal = amount * 1.8, .IncTaxTotal = amount * 1.98, .FreightExTaxAmount = "0",
+                       .TaxCode = "GST", .DeliveryStatus = "P", .Memo = "", .SaleStatus = "I", .MapTo = "Invoice Number"}
+                   Assert.True(myob.AddInvoice(New List(Of intoInvoice) From {row(InvoiceType.Miscellaneous, 100), row(InvoiceType.Miscellaneous, 50)}))
+                   Assert.True(myob.AddInvoice(New List(Of intoInvoice) From {row(InvoiceType.Item, 100)}))
+                   Dim stored = Function(route As String) Newtonsoft.Json.Linq.JArray.Parse(File.ReadAllText(Path.Combine(Global.MYOB.AccountRight.SDK.LocalStore.Folder, gstrMyobApiCompanyId, route & ".json"))).Single()
+                   Assert.Equal({150D, 165D}, {CDec(stored("Sale_Invoice_Miscellaneous")("Subtotal")), CDec(stored("Sale_Invoice_Miscellaneous")("TotalAmount"))})
+                   Assert.Equal(180D, CDec(stored("Sale_Invoice_Item")("Lines")(0)("Total")))
+
+                   gstrMyobApiCompanyId = "2f4dfbaa-0b03-54bc-ad81-34d854e95ac0"
+                   myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
+                   Assert.Equal("True", myob.AddItem(New Global.garroTia.BusinessObjects.Item With {.ItemCode = "RT-500", .ItemName = "Router",
+                       .DefaultIncomeAccountCode = "4-1000", .DefaultExpenseAccountCode = "5-1000"}))
+                   Assert.NotNull(myob.GetItem("RT-500"))
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub SupplierWithAnApostropheIsFoundAndNotAddedTwice()
         Ui.Run(Sub()
