@@ -19,8 +19,8 @@ Public MustInherit Class Myob
     Public MustOverride Function GetSuppliers() As List(Of Supplier)
     Public MustOverride Function GetSupplier(supplierName As String) As Supplier
     Public MustOverride Function IsExistingSupplier(supplierName As String) As Boolean
-    Public MustOverride Function AddCustomer(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
-    Public MustOverride Function AddSupplier(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
+    Public MustOverride Function AddCustomer(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
+    Public MustOverride Function AddSupplier(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
 
     ''' <summary>
     ''' Runs a query on the company file; only the ODBC driver can, so the API answers Nothing.

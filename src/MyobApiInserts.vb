@@ -721,10 +721,10 @@ Partial Public Class MyobApi
     ''' individual's name is split at its first space into first and last name, so GetCustomer finds
     ''' it again as "First Last". The given tax code (GST when blank) is the card's sale and freight code.
     ''' </summary>
-    Public Overrides Function AddCustomer(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
+    Public Overrides Function AddCustomer(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
         Try
             Dim card As New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Customer()
-            Dim taxCode As TaxCodeLink = FillCard(card, companyName, isIndividual, addressLine1, addressLine2, city, state, postalCode, country, phone1, gstCode, eMail)
+            Dim taxCode As TaxCodeLink = FillCard(card, companyName, isIndividual, addressLine1, addressLine2, addressLine3, addressLine4, city, state, postalCode, country, phone1, gstCode, eMail)
             If taxCode Is Nothing Then Return companyName & " - your provided tax code is not valid"
             card.SellingDetails = New CustomerSellingDetails With {.TaxCode = taxCode, .FreightTaxCode = taxCode}
 
@@ -740,10 +740,10 @@ Partial Public Class MyobApi
     ''' <summary>
     ''' Creates a supplier card in the same way as AddCustomer; the tax code becomes its buying code.
     ''' </summary>
-    Public Overrides Function AddSupplier(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
+    Public Overrides Function AddSupplier(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
         Try
             Dim card As New Global.MYOB.AccountRight.SDK.Contracts.Version2.Contact.Supplier()
-            Dim taxCode As TaxCodeLink = FillCard(card, companyName, isIndividual, addressLine1, addressLine2, city, state, postalCode, country, phone1, gstCode, eMail)
+            Dim taxCode As TaxCodeLink = FillCard(card, companyName, isIndividual, addressLine1, addressLine2, addressLine3, addressLine4, city, state, postalCode, country, phone1, gstCode, eMail)
             If taxCode Is Nothing Then Return companyName & " - your provided tax code is not valid"
             card.BuyingDetails = New SupplierBuyingDetails With {.TaxCode = taxCode, .FreightTaxCode = taxCode}
 
@@ -757,10 +757,10 @@ Partial Public Class MyobApi
     End Function
 
     ''' <summary>
-    ''' Fills the name and the one address of a new card, and returns the link of its tax code, or
-    ''' Nothing when the file has no such code.
+    ''' Fills the name and the one address of a new card, its street lines joined by line breaks,
+    ''' and returns the link of its tax code, or Nothing when the file has no such code.
     ''' </summary>
-    Private Function FillCard(card As Contact, companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As TaxCodeLink
+    Private Function FillCard(card As Contact, companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As TaxCodeLink
         card.IsIndividual = isIndividual
         If isIndividual Then
             Dim space As Integer = companyName.Trim().IndexOf(" ")
@@ -771,7 +771,9 @@ Partial Public Class MyobApi
         End If
 
         Dim street As String = addressLine1
-        If Not String.IsNullOrWhiteSpace(addressLine2) Then street = street & vbCrLf & addressLine2
+        For Each line As String In {addressLine2, addressLine3, addressLine4}
+            If Not String.IsNullOrWhiteSpace(line) Then street = street & vbCrLf & line
+        Next
         card.Addresses = New List(Of Address) From {New Address With {.Location = 1, .Street = street, .City = city, .State = state, .PostCode = postalCode, .Country = country, .Phone1 = phone1, .Email = eMail}}
 
         Return TaxCodeLinkOf(GetTaxCodeAsPerCompanyFile(IIf(String.IsNullOrWhiteSpace(gstCode), "GST", gstCode)))

@@ -966,13 +966,13 @@ Public Class MyobOdbc
         Return result
     End Function
 
-    Public Overrides Function AddCustomer(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
+    Public Overrides Function AddCustomer(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
         Dim sql As String = "INSERT INTO Import_Customer_Cards(CoLastName, Address1AddressLine1, Address1AddressLine2, " & _
         "Address1AddressLine3, Address1AddressLine4, Address1Phone1, Address1City, Address1State, Address1PostCode, Address1Country, " & _
         "Address1Email" & ")" & _
                    "VALUES ('{0}','{1}','{2}','{3}','{4}','{5}','{6}','{7}','{8}','{9}','{10}')"
 
-        Dim sqlComm As String = String.Format(sql, EscapeSql(companyName), EscapeSql(addressLine1), EscapeSql(addressLine2), "", "", EscapeSql(phone1), EscapeSql(city), EscapeSql(state), EscapeSql(postalCode), EscapeSql(country), _
+        Dim sqlComm As String = String.Format(sql, EscapeSql(companyName), EscapeSql(addressLine1), EscapeSql(addressLine2), EscapeSql(addressLine3), EscapeSql(addressLine4), EscapeSql(phone1), EscapeSql(city), EscapeSql(state), EscapeSql(postalCode), EscapeSql(country), _
                                               EscapeSql(eMail))
 
 
@@ -1132,13 +1132,13 @@ Public Class MyobOdbc
         Return supplier IsNot Nothing
     End Function
 
-    Public Overrides Function AddSupplier(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
+    Public Overrides Function AddSupplier(companyName As String, isIndividual As Boolean, addressLine1 As String, addressLine2 As String, addressLine3 As String, addressLine4 As String, city As String, state As String, postalCode As String, country As String, phone1 As String, gstCode As String, eMail As String) As String
         Dim sql As String = "INSERT INTO Import_Supplier_Cards(CoLastName, Address1AddressLine1, Address1AddressLine2, " & _
         "Address1AddressLine3, Address1AddressLine4, Address1Phone1, Address1City, Address1State, Address1PostCode, Address1Country, " & _
         "Address1Email" & ")" & _
                    "VALUES ('{0}','{1}','{2}','{3}','{4}','{5}','{6}','{7}','{8}','{9}','{10}')"
 
-        Dim sqlComm As String = String.Format(sql, EscapeSql(companyName), EscapeSql(addressLine1), EscapeSql(addressLine2), "", "", EscapeSql(phone1), EscapeSql(city), EscapeSql(state), EscapeSql(postalCode), EscapeSql(country), _
+        Dim sqlComm As String = String.Format(sql, EscapeSql(companyName), EscapeSql(addressLine1), EscapeSql(addressLine2), EscapeSql(addressLine3), EscapeSql(addressLine4), EscapeSql(phone1), EscapeSql(city), EscapeSql(state), EscapeSql(postalCode), EscapeSql(country), _
                                               EscapeSql(eMail))
 
 

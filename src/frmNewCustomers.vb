@@ -88,7 +88,7 @@ Public Class frmNewCustomers
             Dim reply As Boolean = False
 
             If (existingCustomer = False) Then
-                Dim response As String = _objMyob.AddCustomer(strCust, isIndividual, Addr1, strAddr2, strCity, strState, strPostcode, _
+                Dim response As String = _objMyob.AddCustomer(strCust, isIndividual, Addr1, strAddr2, strAddr3, strAddr4, strCity, strState, strPostcode, _
                                                           strCountry, strPhone, gstrGSTcode, strEmail)
                 ' Any response other than exactly "success" leaves the form open with custValid
                 ' unchanged.

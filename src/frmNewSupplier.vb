@@ -101,7 +101,7 @@ Public Class frmNewSupplier
             Dim blnCustSuccess As Boolean = False
 
             If Not blnCustomerExist Then
-                Dim status As String = _objMyob.AddSupplier(strCustomer, blnIndividual, address1, address2, city, state, postCode, country, phone, gstrGSTcode, email)
+                Dim status As String = _objMyob.AddSupplier(strCustomer, blnIndividual, address1, address2, address3, address4, city, state, postCode, country, phone, gstrGSTcode, email)
                 ' Only the exact status "success" counts; anything else leaves the dialog open and
                 ' custValid unchanged.
                 blnCustSuccess = (status = "success")

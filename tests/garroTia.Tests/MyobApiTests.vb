@@ -88,16 +88,19 @@ Public Class MyobApiTests
                    UseTempConfigFolder()
                    UseApiMyob()
                    gstrCustomer = "O'Neil Electrical"
+                   gstrAddr1 = "1 Wharf Road"
+                   gstrAddr2 = ""
                    gstrGSTcode = "GST"
                    Dim myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
                    For n = 1 To 2
                        custValid = False
                        Dim form As New frmNewSupplier(myob, True)
                        form.Show()
+                       form.txtAddress3.Text = "Unit 5"
                        Click(form, "cmdSave")
                        Assert.True(custValid)
                    Next
-                   Assert.NotNull(myob.GetSupplier("O'Neil Electrical"))
+                   Assert.Equal("1 Wharf Road" & vbCrLf & "Unit 5", myob.GetSupplier("O'Neil Electrical").StreetLine1)
                    Assert.Equal(1, myob.GetSuppliers().Where(Function(s) s.SupplierName = "O'Neil Electrical").Count())
                End Sub)
     End Sub

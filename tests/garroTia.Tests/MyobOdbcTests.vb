@@ -57,12 +57,16 @@ Public Class MyobOdbcTests
                    Dim myob = Global.garroTia.Myob.GetMyobInstance(gMyobType)
                    Dim form As New frmNewCustomers(myob, True)
                    form.Show()
+                   form.txtAddress3.Text = "Unit 5"
+                   form.txtAddress4.Text = "Rear entrance"
                    Click(form, "cmdSave")
                    Assert.True(custValid)
                    Dim found = myob.GetCustomer("harbour lights cafe")
                    Assert.NotNull(found)
                    Assert.Equal("Fremantle", found.City)
-                   Assert.Equal("3 Pier Street", found.StreetLine1)
+                   ' ODBC keeps four street lines; the API one street, its lines joined by line breaks.
+                   Dim street = If(type = MyobType.MyobOdbc, {found.StreetLine1, found.StreetLine3, found.StreetLine4}, found.StreetLine1.Split({vbCrLf}, StringSplitOptions.None))
+                   Assert.Equal({"3 Pier Street", "Unit 5", "Rear entrance"}, street)
                End Sub)
     End Sub
 
