@@ -95,7 +95,7 @@ Public Class FormITQuoter
                 If MsgBox("Error: " & GetADONETError(exp) & ". Do you want to continue the import?", MsgBoxStyle.YesNo, "garroTia") <> vbNo Then
                     Exit Try
                 Else
-                    'Clear list and continue processing
+                    'Clear list and stop processing
 
                     asInvoiceList.Clear()
                     asMiscallaneous.Clear()
@@ -119,7 +119,7 @@ Public Class FormITQuoter
                 If MsgBox("Error: " & exp.Message & ". Do you want to continue the import?", MsgBoxStyle.YesNo, "garroTia") <> vbNo Then
                     Exit Try
                 Else
-                    'Clear list and continue processing
+                    'Clear list and stop processing
 
                     asInvoiceList.Clear()
                     asMiscallaneous.Clear()
@@ -834,11 +834,11 @@ Public Class FormITQuoter
                         ITQuoteTbl.AcceptChanges()
                         If importType = 0 Then
                             If ITHeader(ITQuoteTbl.DefaultView.Item(x), itDs.Tables(0).DefaultView.Item(0), objMyob) = False Then
-                                GoTo Cont
+                                Continue For
                             End If
                         Else
                             If ITHeaderPurchase(ITQuoteTbl.DefaultView.Item(x), itDs.Tables(0).DefaultView.Item(0), objMyob) = False Then
-                                GoTo Cont
+                                Continue For
                             End If
                         End If
                         ITQuoteTbl.AcceptChanges()
@@ -993,6 +993,7 @@ Public Class FormITQuoter
                             End If
 
                             If isTableMapping Then
+                                mapRow = -1
                                 For m As Integer = 0 To mapDs.Tables(0).Rows.Count - 1
                                     If mapDs.Tables(0).Rows(m).Item("GLCode").ToString = "Text" And mapDs.Tables(0).Rows(m).Item("ItQuoterCode").ToString.ToUpper = dt.Rows(c).Item(objITQouterVersion.glcode_description).ToString.ToUpper Or mapDs.Tables(0).Rows(m).Item("GLCode").ToString = "Integer" And mapDs.Tables(0).Rows(m).Item("ItQuoterCode").ToString.ToUpper = dt.Rows(c).Item(objITQouterVersion.glcode_costofsales).ToString.ToUpper Then
                                         mapRow = m
@@ -1003,6 +1004,11 @@ Public Class FormITQuoter
                                         mapRow = m
                                     End If
                                 Next
+
+                                If mapRow < 0 Then
+                                    globals.WriteLog(String.Format("No mapping row and no default row for '{0}'", dt.Rows(c).Item(objITQouterVersion.glcode_description)))
+                                    Continue For
+                                End If
 
                                 If isMapped And mapDs.Tables(0).Rows(mapRow).Item(isExcludedField).ToString.ToUpper = "TRUE" Then
                                     Continue For
@@ -1518,7 +1524,9 @@ Public Class FormITQuoter
                             End If
 
                         Next
-                        commitITData(itDs.Tables(0).DefaultView.Item(0), importType)
+                        If Not commitITData(itDs.Tables(0).DefaultView.Item(0), importType) Then
+                            Exit For
+                        End If
 
                         asInvoiceList.Clear()
                     End If
@@ -1547,7 +1555,6 @@ Public Class FormITQuoter
 
         End If
 
-Cont:
         If globals.IsServiceProcess = False Then
             FormMain.ToolStripProgressBar1.Value = 0
         End If

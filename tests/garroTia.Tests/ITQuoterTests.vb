@@ -142,6 +142,23 @@ Public Class ITQuoterTests
                End Sub)
     End Sub
 
+    ''' <summary>Cancel for one order's unknown customer skips that order only; the next ticked one is imported.</summary>
+    <Fact>
+    Public Sub CancelForAnUnknownCustomerSkipsOnlyThatOrder()
+        srv.Restart()
+        Ui.Run(Sub()
+                   UseTempConfigFolder()
+                   UseOdbcMyob()
+                   Configure("GLMapping", "Quote ID")
+                   Dim f = OpenImport("Sales")
+                   Answers.Enqueue(DialogResult.Cancel)
+                   Import(f, "custorderid", "1001", "1002")
+                   Assert.Equal({"Bayside Dental Group"}, Posted("select distinct CoLastName from Import_Item_Sales"))
+                   Assert.Equal({"1001", "1003"}, Listed(f, "custorderid"))
+                   f.Close()
+               End Sub)
+    End Sub
+
     <Fact>
     Public Sub PurchaseImportPostsABillThroughTheApi()
         srv.Restart()
@@ -160,11 +177,13 @@ Public Class ITQuoterTests
     End Sub
 
     ' Order 1002 has a "Hardware Sales" line (cost of sales 51100) and a "Services Income" line (51300).
+    ' With no match and no default row, the line is left out, not posted to the row before it.
     <Theory>
-    <InlineData("Text", "services income", "41000")>
-    <InlineData("Integer", "51300", "41000")>
-    <InlineData("Text", "Software Sales", "41200")>
-    Public Sub TableMappingMatchesByTextOrNumberElseTheDefaultRowAndSkipsExcludedRows(glCode As String, code As String, account As String)
+    <InlineData("Text", "services income", "true", "41000")>
+    <InlineData("Integer", "51300", "true", "41000")>
+    <InlineData("Text", "Software Sales", "true", "41200")>
+    <InlineData("Text", "Software Sales", "false", "")>
+    Public Sub TableMappingMatchesByTextOrNumberElseTheDefaultRowAndSkipsExcludedRows(glCode As String, code As String, isDefault As String, account As String)
         srv.Restart()
         Ui.Run(Sub()
                    UseTempConfigFolder()
@@ -172,10 +191,10 @@ Public Class ITQuoterTests
                    Configure("TableMapping", "Quote ID",
                              {"Hardware Sales", "Text", "Service", "To Be Printed", "4-1100", "false", "true"},
                              {code, glCode, "Service", "To Be Printed", "4-1000", "false", "false"},
-                             {"Freight Income", "Text", "Service", "To Be Printed", "4-1200", "true", "false"})
+                             {"Freight Income", "Text", "Service", "To Be Printed", "4-1200", isDefault, "false"})
                    Dim f = OpenImport("Sales")
                    Import(f, "custorderid", "1002")
-                   Assert.Equal({"On-site installation (hours) " & account}, Posted("select Description, AccountNumber from Import_Service_Sales"))
+                   Assert.Equal(If(account = "", {}, {"On-site installation (hours) " & account}), Posted("select Description, AccountNumber from Import_Service_Sales"))
                    f.Close()
                End Sub)
     End Sub
