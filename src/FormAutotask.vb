@@ -126,11 +126,12 @@ Public Class FormAutotask
         End If
 
         ' The report name is the upper-cased file name without extension plus the current date and
-        ' time, e.g. "C:\In\batch.xml" gives "BATCH - <date> - <time>". The file name must contain
-        ' a dot.
+        ' time, e.g. "C:\In\batch.xml" gives "BATCH - <date> - <time>". A name without a dot is
+        ' used whole.
         reportName = txtXML.Text.Trim.ToUpper.Substring(txtXML.Text.Trim.ToUpper.LastIndexOf("\") + 1)
 
-        reportName = reportName.Substring(0, reportName.LastIndexOf(".")) & " - " & Now.ToShortDateString & " - " & Now.ToLongTimeString
+        If reportName.Contains(".") Then reportName = reportName.Substring(0, reportName.LastIndexOf("."))
+        reportName = reportName & " - " & Now.ToShortDateString & " - " & Now.ToLongTimeString
 
         objMyob = Myob.GetMyobInstance(globals.gMyobType)
 
@@ -1104,6 +1105,7 @@ headerskip:
                 End Select
             Next
         Catch ex As Exception
+            FormMain.MainStatus.Text = "Unable to import. " & ex.Message
             Return False
         Finally
             asInvoiceList.Clear()

@@ -51,6 +51,22 @@ Public Class AutotaskImportTests
                End Sub)
     End Sub
 
+    ''' <summary>A typed file name without a dot is imported, the report named after the whole name.</summary>
+    <Fact>
+    Public Sub FileNameWithoutADotIsImported()
+        Ui.Run(Sub()
+                   UseTempConfigFolder()
+                   UseOdbcMyob()
+                   AutotaskKit.WriteMapping()
+                   Dim noDot = Path.Combine(strAppDir, "export")
+                   File.Move(AutotaskKit.Export("Acme Pty Ltd", "INV8", AutotaskKit.Line("Remote Support", "", "1", "", "80")), noDot)
+                   Dim f = AutotaskKit.Import(noDot)
+                   Assert.True(f.cmdImport.Enabled)
+                   Assert.Equal("INV8", CStr(AutotaskKit.Rows("Import_Service_Sales").Single()("InvoiceNumber")))
+                   f.Close()
+               End Sub)
+    End Sub
+
     ''' <summary>Item lines: quantity from the hours, else the quantity, else one unit; tax by company country.</summary>
     <Theory>
     <InlineData("Australia", "1.5", "", "150", 1.5, 100, "GST", 110)>
