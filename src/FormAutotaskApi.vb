@@ -1113,7 +1113,8 @@ Public Class FormAutotaskApi
     ''' file. Single quotes are doubled for the DataTable filter, and XmlResolver is Nothing so no
     ''' external resources are resolved while reading. If neither matches, the user is prompted:
     ''' Cancel returns False and stops the run, Yes opens the new-customer form and No opens it for
-    ''' mapping. The result is custValid, which is set True here only on a match.
+    ''' mapping. A service run is not asked: it adds the customer as Yes does. The result is
+    ''' custValid, which is set True here only on a match.
     ''' </summary>
     Private Function Header(ByVal account As Account) As Boolean
         If stopImport Then Return False
@@ -1193,7 +1194,12 @@ Public Class FormAutotaskApi
                                       "To create new customer press YES" & Environment.NewLine & _
                                       "To map with an existing customer press NO" & Environment.NewLine & _
                                       "To skip import press CANCEL"
-            intMsgRes = MsgBox(strPrompt, MsgBoxStyle.YesNoCancel, "garroTia")
+            If Not IsServiceProcess Then
+                intMsgRes = MsgBox(strPrompt, MsgBoxStyle.YesNoCancel, "garroTia")
+            Else
+                WriteLog("The customer " & mstrCustName & " does not exist in MYOB." & Environment.NewLine & "Adding new customer")
+                intMsgRes = MsgBoxResult.Yes
+            End If
             gstrCustomer = mstrCustName
             If (intMsgRes = MsgBoxResult.Cancel) Then
                 Return False
@@ -1206,7 +1212,12 @@ Public Class FormAutotaskApi
             Else
                 frn = New frmNewCustomers(objMyob, False)
             End If
-            frn.ShowDialog()
+            If Not IsServiceProcess Then
+                frn.ShowDialog()
+            Else
+                frn.frmNewCustomers_Load(Nothing, Nothing)
+                frn.cmdSave_Click(Nothing, Nothing)
+            End If
             ' Mapping leaves the chosen MYOB card in gstrCustomer once the dialog closes.
             If intMsgRes = MsgBoxResult.No Then mstrCustName = gstrCustomer
         Else
@@ -1221,7 +1232,7 @@ Public Class FormAutotaskApi
     ''' InvoiceNumber, falling back to the id when that is blank. A number already in MYOB is asked
     ''' about only once per run; invoiceNumCol then supplies the decision for every later
     ''' occurrence. Yes keeps the number and No maps it to blank. Cancel returns False, which ends
-    ''' the whole run.
+    ''' the whole run. A service run is not asked and keeps the number, as Yes does.
     ''' </summary>
     Private Function Invoice(ByVal inv As Invoice) As Boolean
         Dim objMyob As Myob = Myob.GetMyobInstance(gMyobType)
@@ -1248,7 +1259,12 @@ Public Class FormAutotaskApi
                                           "To overwrite it, press YES" & Environment.NewLine & _
                                           "To create new invoice, press NO" & Environment.NewLine & _
                                           "To skip import press CANCEL"
-                Dim intMsgRes As Integer = MsgBox("The Invoice Number " & mstrInvoiceNumber & " already exists. Do you want to overwrite it?", MsgBoxStyle.YesNoCancel, "AutoTask")
+                Dim intMsgRes As Integer = MsgBoxResult.Yes
+                If Not IsServiceProcess Then
+                    intMsgRes = MsgBox("The Invoice Number " & mstrInvoiceNumber & " already exists. Do you want to overwrite it?", MsgBoxStyle.YesNoCancel, "AutoTask")
+                Else
+                    WriteLog(strPrompt & Environment.NewLine & "Keeping the number")
+                End If
                 If (intMsgRes = MsgBoxResult.Cancel) Then
                     Return False
                 ElseIf (intMsgRes = MsgBoxResult.No) Then
@@ -1266,8 +1282,9 @@ Public Class FormAutotaskApi
 
     ''' <summary>
     ''' Copies the line's fields, then fetches the allocation code, ticket, contact, resource, role,
-    ''' contract and time entry. Each lookup happens only when its id is above 0, so a skipped
-    ''' lookup leaves its field as it was. It returns False only when abort is seen between lookups.
+    ''' contract and time entry. Each lookup happens only when its id is above 0. The allocation
+    ''' code, contact and role name are cleared first, so a line without them does not take the
+    ''' previous line's. It returns False only when abort is seen between lookups.
     ''' </summary>
     Private Function InvoiceItem(ByVal item As BillingItem, ByRef client As AutotaskApi) As Boolean
         mstrItemName = item.ItemName
@@ -1277,6 +1294,9 @@ Public Class FormAutotaskApi
         mstrExtendedPrice = item.ExtendedPrice
         mstrGrossAmount = item.TotalAmount
         mstrTypeOfTransaction = item.Type
+        mstrATCode = ""
+        mstrContact = ""
+        mstrRoleName = ""
 
         If stopImport Then Return False
         If item.AllocationCodeID > 0 Then

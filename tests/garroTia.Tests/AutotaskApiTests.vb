@@ -35,7 +35,7 @@ Public Class AutotaskServiceFixture
                       <%= person("Resource", 30, "Sam", "Nguyen") %><%= person("Resource", 31, "Priya", "Patel") %>
                       <%= ticket(60, 1, 40, 30) %><%= ticket(61, 2, 41, 31) %><%= ticket(62, 3, 41, 31) %>
                       <%= invoice(1001, 1, "today-1") %><%= invoice(1002, 2, "today-1") %><%= invoice(1003, 1, "today") %><%= invoice(1004, 1, "today-2") %><%= invoice(1005, 3, "today-40") %>
-                      <%= line(1, 1001, 60, 100) %><%= line(2, 1001, 60, 50) %><%= line(3, 1002, 61, 80) %><%= line(4, 1003, 60, 70) %><%= line(5, 1004, 60, 60) %><%= line(6, 1005, 62, 90) %>
+                      <%= line(1, 1001, 60, 100) %><%= line(2, 1001, 60, 50) %><%= line(3, 1002, 61, 80) %><%= line(4, 1003, 60, 70) %><%= line(5, 1004, 60, 60) %><%= line(6, 1005, 62, 90) %><%= line(7, 1004, 0, 40) %>
                   </AutotaskData>
         doc.Save(data)
         Dim exe = Path.Combine(RepoRoot(), "stubs", "AutotaskService", "bin", "Release", "net48", "AutotaskService.exe")
@@ -141,6 +141,55 @@ Public Class AutotaskApiTests
                    CloseMyobConnection()
                    Assert.Equal({"7005"}, rows.Select(Function(r) CStr(r("InvoiceNumber"))))
                    Assert.Equal({"Blue Sky Consulting"}, rows.Select(Function(r) CStr(r("CoLastName"))), StringComparer.OrdinalIgnoreCase)
+               End Sub)
+    End Sub
+
+    ''' <summary>A line without a ticket does not take the contact of the line before it.</summary>
+    <Fact>
+    Public Sub LineWithoutATicketHasNoContactOfTheLineBefore()
+        Ui.Run(Sub()
+                   UseTempConfigFolder()
+                   UseOdbcMyob()
+                   SaveApiSettings("today")
+                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
+                   Dim form = OpenImportForm()
+                   Field(form, "dtFrom").Value = Date.Today.AddDays(-2)
+                   Field(form, "dtTo").Value = Date.Today.AddDays(-2)
+                   Field(form, "rbSelected").Checked = True
+                   Click(form, "cmdImport")
+                   form.Close()
+                   Dim descriptions = AutotaskKit.Rows("Import_Service_Sales").OrderByDescending(Function(r) CDbl(r("ExTaxAmount"))).Select(Function(r) CStr(r("Description"))).ToList()
+                   CloseMyobConnection()
+                   Assert.Contains("Contact:  Mia Roberts", descriptions(0))
+                   Assert.DoesNotContain("Contact:", descriptions(1))
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A service run asks nothing: an unknown account becomes a new card, and a second run keeps
+    ''' the invoice number that MYOB already has.
+    ''' </summary>
+    <Fact>
+    Public Sub ServiceRunAddsAnUnknownCustomerAndKeepsAnExistingNumberWithoutAsking()
+        Ui.Run(Sub()
+                   UseTempConfigFolder()
+                   UseApiMyob()
+                   SaveApiSettings("today")
+                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
+                   Dim form = OpenImportForm()
+                   Messages.Clear()
+                   Try
+                       For attempt = 1 To 2
+                           Assert.True(form.AtImportApi(Date.Today.AddDays(-40), Date.Today.AddDays(-40), True))
+                       Next
+                   Finally
+                       IsServiceProcess = False
+                       form.Close()
+                   End Try
+                   Assert.Empty(Messages)
+                   Assert.NotNull(Myob.GetMyobInstance(gMyobType).GetCustomer("Harbour Cafe"))
+                   Dim invoices = Newtonsoft.Json.Linq.JArray.Parse(File.ReadAllText(Path.Combine(Global.MYOB.AccountRight.SDK.LocalStore.Folder, gstrMyobApiCompanyId, "Sale_Invoice_Service.json")))
+                   Assert.Equal({"7005", "7005"}, invoices.Where(Function(i) CStr(i("Customer")("Name")) = "Harbour Cafe").Select(Function(i) CStr(i("Number"))))
                End Sub)
     End Sub
 
