@@ -95,7 +95,7 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    SaveApiSettings("yesterday")
-                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
+                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
                    Dim form = OpenImportForm()
                    Messages.Clear()
                    Click(form, "cmdImport")
@@ -126,11 +126,8 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    SaveApiSettings("today")
-                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
-                   Dim form = OpenImportForm()
-                   Field(form, "dtFrom").Value = Date.Today.AddDays(-40)
-                   Field(form, "dtTo").Value = Date.Today.AddDays(-40)
-                   Field(form, "rbSelected").Checked = True
+                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
+                   Dim form = OpenImportForm(40)
                    Messages.Clear()
                    Answers.Enqueue(DialogResult.No)
                    AutotaskKit.AnswerNewCustomer("Blue Sky Consulting")
@@ -151,11 +148,8 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    SaveApiSettings("today")
-                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
-                   Dim form = OpenImportForm()
-                   Field(form, "dtFrom").Value = Date.Today.AddDays(-2)
-                   Field(form, "dtTo").Value = Date.Today.AddDays(-2)
-                   Field(form, "rbSelected").Checked = True
+                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
+                   Dim form = OpenImportForm(2)
                    Click(form, "cmdImport")
                    form.Close()
                    Dim descriptions = AutotaskKit.Rows("Import_Service_Sales").OrderByDescending(Function(r) CDbl(r("ExTaxAmount"))).Select(Function(r) CStr(r("Description"))).ToList()
@@ -175,7 +169,7 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseApiMyob()
                    SaveApiSettings("today")
-                   File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
+                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
                    Dim form = OpenImportForm()
                    Messages.Clear()
                    Try
@@ -229,12 +223,20 @@ Public Class AutotaskApiTests
         XML_Write()
     End Sub
 
-    Private Shared Function OpenImportForm() As Global.garroTia.FormAutotaskApi
+    Private Const RemoteSupportMapping As String = "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf
+
+    ''' <summary>Opens the import screen; given a day (days ago), selects that day as the range.</summary>
+    Private Shared Function OpenImportForm(Optional daysAgo As Integer = -1) As Global.garroTia.FormAutotaskApi
         Dim main = Global.garroTia.My.MyProject.Forms.FormMain
         main.Show()
         Dim form = Global.garroTia.My.MyProject.Forms.FormAutotaskApi
         form.MdiParent = main
         form.Show()
+        If daysAgo >= 0 Then
+            Field(form, "dtFrom").Value = Date.Today.AddDays(-daysAgo)
+            Field(form, "dtTo").Value = Date.Today.AddDays(-daysAgo)
+            Field(form, "rbSelected").Checked = True
+        End If
         Return form
     End Function
 End Class
