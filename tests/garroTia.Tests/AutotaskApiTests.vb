@@ -95,7 +95,6 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    SaveApiSettings("yesterday")
-                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
                    Dim form = OpenImportForm()
                    Messages.Clear()
                    Click(form, "cmdImport")
@@ -126,7 +125,6 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    SaveApiSettings("today")
-                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
                    Dim form = OpenImportForm(40)
                    Messages.Clear()
                    Answers.Enqueue(DialogResult.No)
@@ -148,7 +146,6 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseOdbcMyob()
                    SaveApiSettings("today")
-                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
                    Dim form = OpenImportForm(2)
                    Click(form, "cmdImport")
                    form.Close()
@@ -169,7 +166,6 @@ Public Class AutotaskApiTests
                    UseTempConfigFolder()
                    UseApiMyob()
                    SaveApiSettings("today")
-                   File.WriteAllText(gstrCodesFileName, RemoteSupportMapping)
                    Dim form = OpenImportForm()
                    Messages.Clear()
                    Try
@@ -211,7 +207,9 @@ Public Class AutotaskApiTests
                End Sub)
     End Sub
 
+    ''' <summary>Saves the api settings and the one mapping row (Remote Support to 4-1000) as Configuration > Autotask does.</summary>
     Private Shared Sub SaveApiSettings(duration As String)
+        File.WriteAllText(gstrCodesFileName, "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf)
         gstrAutoTaskDataSource = "api"
         gstrAutoTaskApiUserName = AutotaskServiceFixture.User
         gstrAutoTaskApiPassword = AutotaskServiceFixture.Password
@@ -222,8 +220,6 @@ Public Class AutotaskApiTests
         gstrMapTo = "Invoice Number"
         XML_Write()
     End Sub
-
-    Private Const RemoteSupportMapping As String = "Remote Support,Allocation Code Name,Service,To Be Printed,4-1000,False,Z,False" & vbCrLf
 
     ''' <summary>Opens the import screen; given a day (days ago), selects that day as the range.</summary>
     Private Shared Function OpenImportForm(Optional daysAgo As Integer = -1) As Global.garroTia.FormAutotaskApi
